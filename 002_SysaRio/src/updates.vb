@@ -1,0 +1,274 @@
+Imports System
+Imports System.ComponentModel
+Imports System.Diagnostics.FileVersionInfo
+Imports System.Text
+Imports System.Xml
+Imports System.Net
+Imports System.IO
+Imports System.Xml.Linq
+
+Module updates
+
+    Dim var_connessione_disponibile
+
+    Public Sub CheckSoftwareUpdates()
+
+        ControlloConnessioneRete()
+
+        If var_connessione_disponibile = False Then
+            Exit Sub
+        Else
+            NuovoControlloAggiornamentoSoftware()
+        End If
+
+    End Sub
+
+    Public Sub NuovoControlloAggiornamentoSoftware()
+
+        System.Net.ServicePointManager.SecurityProtocol = System.Net.SecurityProtocolType.Ssl3 Or SecurityProtocolType.Tls Or SecurityProtocolType.Tls11 Or SecurityProtocolType.Tls12
+
+        Dim var_corretto As Integer = 1
+
+        Try
+            Dim WebService = "https://www.vendor.example/aggiornamenti/updates.xml"
+            Dim Client As New WebClient
+            Dim raw As String = Client.DownloadString(WebService)
+            Dim content = XElement.Parse(raw)
+            Dim updates = content.Element("hbr")
+
+            If Not updates Is Nothing Then
+                Dim UpdatedMajorVersion As Integer
+                UpdatedMajorVersion = Convert.ToInt32(updates.Attribute("major").Value)
+
+                Dim UpdatedMinorVersion As Integer
+                UpdatedMinorVersion = Convert.ToInt32(updates.Attribute("minor").Value)
+
+                Dim UpdatedBugVersion As Integer
+                UpdatedBugVersion = Convert.ToInt32(updates.Attribute("bug").Value)
+
+                Dim UpdatedBuildVersion As Integer
+                UpdatedBuildVersion = Convert.ToInt32(updates.Attribute("build").Value)
+
+                If UpdatedMajorVersion > var.majorVar Then
+                    If MessageBox.Show(varLang_download_update, varLang_update_found, MessageBoxButtons.YesNo, MessageBoxIcon.Information) = DialogResult.Yes Then
+                        var_corretto = 0
+                        DownloadNewVersion()
+                    End If
+                ElseIf UpdatedMajorVersion = var.majorVar Then
+                    If UpdatedMinorVersion > var.minorVar Then
+                        If MessageBox.Show(varLang_download_update, varLang_update_found, MessageBoxButtons.YesNo, MessageBoxIcon.Information) = DialogResult.Yes Then
+                            var_corretto = 0
+                            DownloadNewVersion()
+                        End If
+                    ElseIf UpdatedMinorVersion = var.minorVar Then
+                        If UpdatedBugVersion > var.bugVar Then
+                            If MessageBox.Show(varLang_download_update, varLang_update_found, MessageBoxButtons.YesNo, MessageBoxIcon.Information) = DialogResult.Yes Then
+                                var_corretto = 0
+                                DownloadNewVersion()
+                            End If
+                        ElseIf UpdatedBugVersion = var.bugVar Then
+                            If UpdatedBuildVersion > var.buildVar Then
+                                If MessageBox.Show(varLang_download_update, varLang_update_found, MessageBoxButtons.YesNo, MessageBoxIcon.Information) = DialogResult.Yes Then
+                                    var_corretto = 0
+                                    DownloadNewVersion()
+                                End If
+                            Else
+                                info.btnCheckUpdates.Text = "HBR is Updated"
+                            End If
+                        Else
+                            info.btnCheckUpdates.Text = "HBR is Updated"
+                        End If
+                    Else
+                        info.btnCheckUpdates.Text = "HBR is Updated"
+                    End If
+                Else
+                    info.btnCheckUpdates.Text = "HBR is Updated"
+                End If
+            Else
+                info.btnCheckUpdates.Text = "HBR is Updated"
+            End If
+
+            If var_corretto = 1 Then
+                CheckNewVersionLanguageInUse()
+            End If
+
+        Catch ex As Exception
+
+        End Try
+
+    End Sub
+
+    Public Sub ControlloConnessioneRete()
+
+        var_connessione_disponibile = My.Computer.Network.IsAvailable
+
+        If var_connessione_disponibile = False Then
+            MessageBox.Show(var_lingua_notice1, var_lingua_errore, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
+
+        Dim pingSuccess As Boolean = False
+
+        Try
+            pingSuccess = My.Computer.Network.Ping("www.vendor.example")
+        Catch ex As Exception
+
+        End Try
+
+        If pingSuccess = False Then
+            Dim myNotification As New ToastNotification(var_lingua_notice1, var_lingua_errore, My.Resources.logo150_2024)
+            myNotification.Show()
+            Exit Sub
+        End If
+
+    End Sub
+
+    Public Sub DownloadNewVersion()
+
+        Dim webClient As New System.Net.WebClient
+        AddHandler webClient.DownloadFileCompleted, AddressOf client_DownloadCompleted
+        webClient.DownloadFileAsync(New Uri("https://www.vendor.example/?download=112"), Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) + "\Zalvara\Backup & Restore\backup-restore.exe")
+
+    End Sub
+
+    Private Sub client_DownloadCompleted(sender As Object, e As System.ComponentModel.AsyncCompletedEventArgs)
+        Process.Start(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) + "\Zalvara\Backup & Restore\backup-restore.exe")
+    End Sub
+
+    Public Sub DownloadElencoLingue()
+
+        ControlloConnessioneRete()
+
+        My.Computer.FileSystem.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\Zalvara\Backup & Restore")
+
+        If My.Computer.FileSystem.FileExists(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\Zalvara\Backup & Restore\translations.txt") = True Then
+            My.Computer.FileSystem.DeleteFile(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) + "\Zalvara\Backup & Restore\translations.txt")
+        End If
+
+        Try
+
+            Dim translationsArray As XElement
+
+            Dim client = New WebClient With {
+                .Encoding = Encoding.UTF8
+            }
+
+            Dim raw = client.DownloadString("https://www.vendor.example/localizations/hbr/translations.xml")
+
+            translationsArray = XElement.Parse(raw)
+
+            For Each x In translationsArray.Elements
+
+                Dim languageitem As New ListViewItem(translationsArray.Element(x.Name.ToString).Element("lang_name").Value.ToString)
+                languageitem.Tag = translationsArray.Element(x.Name.ToString).Element("filename").Value.ToString
+
+                languageitem.SubItems.Add(translationsArray.Element(x.Name.ToString).Element("version").Value.ToString)
+                languageitem.SubItems.Add(translationsArray.Element(x.Name.ToString).Element("translator").Value.ToString)
+
+                If Not My.Computer.FileSystem.FileExists(My.Application.Info.DirectoryPath & "\lang\" & languageitem.Tag) Then
+                    languageitem.ImageIndex = 0
+                Else
+
+                    Dim docx As New XmlDocument
+                    docx.Load(My.Application.Info.DirectoryPath & "\lang\" & languageitem.Tag)
+                    Dim installedlanguageversion As String = docx.GetElementsByTagName("version").Item(0).InnerText
+
+                    Dim sito_1 As Decimal
+                    sito_1 = translationsArray.Element(x.Name.ToString).Element("version").Value.ToString
+
+                    Dim locale_1 As Decimal
+                    locale_1 = installedlanguageversion
+
+                    If sito_1 > locale_1 Then
+                        languageitem.ImageIndex = 1
+                    End If
+
+                End If
+
+                Lingua.lst_Languages.Items.Add(languageitem)
+
+            Next
+
+        Catch ex As Exception
+
+            Dim myNotification As New ToastNotification(var_lingua_notice1, var_lingua_errore, My.Resources.logo150_2024)
+            myNotification.Show()
+
+        End Try
+
+    End Sub
+
+    Public Sub DownloadLanguageFileFromServer(SelectedLanguageFile As String, SelectedLanguageName As String)
+
+        ControlloConnessioneRete()
+
+        If My.Computer.FileSystem.FileExists(My.Application.Info.DirectoryPath & "\lang\" & SelectedLanguageFile) Then
+            My.Computer.FileSystem.DeleteFile(My.Application.Info.DirectoryPath & "\lang\" & SelectedLanguageFile)
+        End If
+
+        Try
+            My.Computer.Network.DownloadFile("https://www.vendor.example/localizations/hbr/" & SelectedLanguageFile, My.Application.Info.DirectoryPath + "\lang\" + SelectedLanguageFile)
+        Catch ex As Exception
+            Dim myNotification As New ToastNotification(var_lingua_notice1, var_lingua_errore, My.Resources.logo150_2024)
+            myNotification.Show()
+        End Try
+
+        If My.Computer.FileSystem.FileExists(My.Application.Info.DirectoryPath & "\lang\" & SelectedLanguageFile) Then
+            Dim myNotification As New ToastNotification(SelectedLanguageName, var_language_download_completed, My.Resources.logo150_2024)
+            myNotification.Show()
+        End If
+
+    End Sub
+
+    Public Sub CheckNewVersionLanguageInUse()
+
+        Dim LanguageFile As String
+        LanguageFile = My.Settings.Language
+
+        Dim docx As New XmlDocument
+        docx.Load(My.Application.Info.DirectoryPath & "\lang\" & LanguageFile & ".xml")
+        Dim installedlanguageversion As String = docx.GetElementsByTagName("version").Item(0).InnerText
+
+        Dim translationVersion = "0"
+        Dim translationName As String
+
+        Try
+
+            Dim translationsArray As XElement
+
+            Dim client = New WebClient With {
+                .Encoding = Encoding.UTF8
+            }
+
+            Dim raw = client.DownloadString("https://www.vendor.example/localizations/hbr/translations.xml")
+
+            translationsArray = XElement.Parse(raw)
+
+            For Each x In translationsArray.Elements
+
+                If translationsArray.Element(x.Name.ToString).Element("filename").Value.ToString = LanguageFile & ".xml" Then
+                    translationVersion = translationsArray.Element(x.Name.ToString).Element("version").Value.ToString
+                    translationName = translationsArray.Element(x.Name.ToString).Element("lang_name").Value.ToString
+                    Dim sito_1 As Decimal = New Decimal
+                    sito_1 = translationVersion
+                    Dim locale_1 As Decimal = New Decimal
+                    locale_1 = installedlanguageversion
+
+                    If sito_1 > locale_1 Then
+                        If MessageBox.Show(var_newlanguageupdate_message, var_newlanguageupdate_title, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
+                            DownloadLanguageFileFromServer(LanguageFile & ".xml", translationName)
+                        End If
+                    End If
+                End If
+
+
+            Next
+
+        Catch ex As Exception
+            Dim myNotification As New ToastNotification(var_lingua_notice1, var_lingua_errore, My.Resources.logo150_2024)
+            myNotification.Show()
+        End Try
+
+    End Sub
+
+End Module
