@@ -155,7 +155,7 @@ Module opera
 
             ' The password applies only to the outer archive. The two inner temp archives are
             ' never encrypted, and restore extracts them without a password.
-            If Backup_Restore.chk_PasswordProtected.Checked = True Then
+            If Backup_Restore.SwitchPasswordProtected.Checked = True Then
                 Dim password As String = " -p" & QuotaArgomento(Backup_Restore.txt_ArchivePassword.Text)
                 compressing_password.StartInfo.Arguments = "a " & Chr(34) & DestinationFile & Chr(34) & " " & Chr(34) & DirectoryTemp & Chr(34) & level_compression & password
             Else
@@ -181,7 +181,7 @@ Module opera
             compressing_mail_password.StartInfo.UseShellExecute = False
             compressing_mail_password.StartInfo.FileName = My.Application.Info.DirectoryPath & "\7zip\7za.exe"
 
-            If Backup_Restore.chk_PasswordProtected.Checked = True Then
+            If Backup_Restore.SwitchPasswordProtected.Checked = True Then
                 Dim password As String = " -p" & QuotaArgomento(Backup_Restore.txt_ArchivePassword.Text)
                 compressing_mail_password.StartInfo.Arguments = "a " & Chr(34) & DestinationFile & Chr(34) & " " & Chr(34) & DirectoryMailTemp & Chr(34) & level_compression & password
             Else
@@ -236,7 +236,7 @@ Module opera
             Extracting.StartInfo.UseShellExecute = False
             Extracting.StartInfo.FileName = My.Application.Info.DirectoryPath & "\7zip\7za.exe"
 
-            If Backup_Restore.chk_PasswordProtected.Checked = True Then
+            If Backup_Restore.SwitchPasswordProtected.Checked = True Then
                 Dim password As String = " -p" & QuotaArgomento(Backup_Restore.txt_ArchivePassword.Text)
                 ' This unpacks the outer archive into the shared temp folder and overwrites (-y)
                 ' any leftover opera_browser.7z or opera_mail.7z from an earlier run.

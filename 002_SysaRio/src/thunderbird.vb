@@ -1,4 +1,4 @@
-Module thunderbird
+Partial Module thunderbird
 
     Dim LogOperazione As String = ""
 

@@ -1,0 +1,17 @@
+Imports SysaRio
+Imports SysaRio.My
+
+<Collection("Programma")>
+Public Class MainFormTests
+    <Fact>
+    Public Sub MainFormLoadsEnabledModulesAndItalianTexts()
+        Dim Principale As Backup_Restore = MyProject.Forms.Backup_Restore
+        Principale.Show()
+        Application.DoEvents()
+        Assert.Contains("Google Chrome", Principale.combo_software.Items.Cast(Of Object).Select(Function(i) i.ToString()))
+        Assert.True(Principale.combo_software.Sorted)
+        Assert.Equal(0, Principale.combo_software.SelectedIndex)
+        Assert.Equal("Avvia", Principale.btn_avvia.Text)
+        Assert.Equal("&Opzioni", Principale.menu_opzioni.Text)
+    End Sub
+End Class
