@@ -8,9 +8,42 @@ Partial Module ottimizzazione
     ''' </summary>
     Public Ottimizzazione As optimization.optimization
 
+    ''' <summary>
+    ''' Assigns Ottimizzazione; it runs once, before the first routine of the module.
+    ''' </summary>
+    Sub New()
+        Ottimizzazione = New optimization.optimization
+    End Sub
+
+    ''' <summary>
+    ''' Empties both lists of the Ottimizza window before a scan fills them again.
+    ''' </summary>
+    Public Sub AzzeraDati()
+        Ottimizza.listSoftwareInfo.Items.Clear()
+        Ottimizza.listSoftwareOptimization.Items.Clear()
+    End Sub
+
 '-----------------------------------------------------------------------------------------
 ' PALE MOON 
 '-----------------------------------------------------------------------------------------
+    ''' <summary>
+    ''' Fills both lists for Pale Moon. The three labels are the ones OttimizzaPaleMoon matches:
+    ''' "Bookmark Backups", "Cache" and "Thumbnails".
+    ''' </summary>
+    Public Sub ScansionaPaleMoon()
+        AzzeraDati()
+        Dim PaleMoonP As New optimization.PaleMoonClass
+        PaleMoonP = Ottimizzazione.PaleMoonOptimization(My.Settings.palemoon_path)
+        Ottimizza.listSoftwareInfo.Items.Add(varLinguaVersioneSoftware & ": " & PaleMoonP.Version)
+        Ottimizza.listSoftwareInfo.Items.Add(varLinguaCartellaProfiloDefault & ": " & PaleMoonP.DefaultProfileFolder)
+        Ottimizza.listSoftwareInfo.Items.Add(varLinguaCartellaProfiloSize & ": " & PaleMoonP.ProfileFolderSize)
+        Ottimizza.listSoftwareInfo.Items.Add(varLinguaCartellaProfiloLocale & ": " & PaleMoonP.LocalProfileFolder)
+        Ottimizza.listSoftwareInfo.Items.Add(varLinguaCartellaProfiloLocaleSize & ": " & PaleMoonP.LocalProfileFolderSize)
+        Ottimizza.listSoftwareOptimization.Items.Add("Bookmark Backups: " & PaleMoonP.BookmarkbackupsSize, True)
+        Ottimizza.listSoftwareOptimization.Items.Add("Cache: " & PaleMoonP.CacheFolderSize, True)
+        Ottimizza.listSoftwareOptimization.Items.Add("Thumbnails: " & PaleMoonP.ThumbnailFolderSize, True)
+    End Sub
+
     Public Sub OttimizzaPaleMoon()
         Dim PaleMoonP As New optimization.PaleMoonClass
         PaleMoonP = Ottimizzazione.PaleMoonOptimization(My.Settings.palemoon_path)
