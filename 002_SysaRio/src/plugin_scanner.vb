@@ -324,7 +324,7 @@ Module plugin_scanner
 
                         ' The profile column shows only the profile folder name, for example
                         ' xyz.default-release.
-                        varcontenitore_pluginscanner(4) = profilefirefox.Replace(Browser_ProfileFolder & "\Profiles\", "")
+                        varcontenitore_pluginscanner(4) = My.Computer.FileSystem.GetDirectoryInfo(profilefirefox).Name
                         lstrow = New ListViewItem(varcontenitore_pluginscanner)
                         ' The Tag holds the .xpi path as given.
                         lstrow.Tag = My.Computer.FileSystem.GetFileInfo(pluginsx(indexfirefox)).ToString
@@ -385,7 +385,7 @@ Module plugin_scanner
                         If Not varcontenitore_pluginscanner(3) Is varLingua_pluginscanner_safe And Not varcontenitore_pluginscanner(3) Is varLingua_pluginscanner_unsafe Then
                             varcontenitore_pluginscanner(3) = varLingua_pluginscanner_unknown
                         End If
-                        varcontenitore_pluginscanner(4) = profilefirefox.Replace(Browser_ProfileFolder & "\Profiles\", "")
+                        varcontenitore_pluginscanner(4) = My.Computer.FileSystem.GetDirectoryInfo(profilefirefox).Name
                         lstrow = New ListViewItem(varcontenitore_pluginscanner)
                         lstrow.Tag = My.Computer.FileSystem.GetFileInfo(plugins(index2)).ToString
                         PluginScanner.lstPlugins.Items.Add(lstrow)
