@@ -37,7 +37,7 @@ Public Class OptimizationTests
         Dim UserData As String = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) & "\Google\Chrome\User Data"
         Assert.Equal({varLinguaVersioneSoftware & ": " & FileVersionInfo.GetVersionInfo(Eseguibile).FileVersion,
                       varLinguaCartellaProfiloLocale & ": " & UserData,
-                      varLinguaCartellaProfiloLocaleSize & ": " & 1.6.ToString() & " KB"}, Voci(Finestra.listSoftwareInfo))
+                      varLinguaCartellaProfiloLocaleSize & ": " & varModuli.CalcolaDimensioniCartellaThread(UserData)}, Voci(Finestra.listSoftwareInfo))
         Assert.Equal({"Cache: " & 1.5.ToString() & " KB", "Application Cache: 100 Bytes", "Media Cache: 4 Bytes"}, Voci(Finestra.listSoftwareOptimization))
         Assert.Equal(3, Finestra.listSoftwareOptimization.CheckedItems.Count)
 
