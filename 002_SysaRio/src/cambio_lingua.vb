@@ -31,7 +31,7 @@ Module cambio_lingua
             .btnCheckUpdates.Text = var_check_software_updates
         End With
         With Lingua
-            .Text = var_lingua_lingua
+            .Text = var_lingua_lingua.Replace("&", "")
             .lblLingua.Text = var_lingua_linguatesto
             .label_lingua.Text = var_lingua_linguatesto & " " & var_lingua_nomelingua
             .label_tradotto.Text = var_lingua_traduttore & " " & var_lingua_nometraduttore
