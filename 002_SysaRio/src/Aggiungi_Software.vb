@@ -41,9 +41,9 @@ Public Class Aggiungi_Software
 
     Private Sub btn_sfoglia_nome_Click(sender As Object, e As EventArgs) Handles btn_sfoglia_nome.Click
         If Search_Name.ShowDialog = Windows.Forms.DialogResult.OK Then
-            ' Keeps only the part after the last backslash, e.g. "C:\Apps\tool.exe" gives
-            ' "tool.exe". A name with no backslash is kept whole.
-            txt_nome_file.Text = Search_Name.FileName.Remove(0, Search_Name.FileName.LastIndexOf(("\")) + 1)
+            ' Keeps only the file name, e.g. "C:\Apps\tool.exe" gives "tool.exe" (the dialog
+            ' gives "/" separators under Mono).
+            txt_nome_file.Text = IO.Path.GetFileName(Search_Name.FileName)
         End If
     End Sub
 

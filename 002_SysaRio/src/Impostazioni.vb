@@ -1225,9 +1225,9 @@ Public Class Impostazioni
 
         Dim x As Integer
         For x = 0 To col_files.Count - 1
-            ' Keeps the text after the last backslash and drops the last four characters, the
-            ' extension: a path ending in \MyApp.mdl gives MyApp.
-            str_fileName = col_files(x).Substring(col_files(x).LastIndexOf("\") + 1)
+            ' Keeps the file name (GetFiles gives "/" separators under Mono) and drops the last four
+            ' characters, the extension: a path ending in \MyApp.mdl gives MyApp.
+            str_fileName = Path.GetFileName(col_files(x))
             str_fileName = str_fileName.Remove(str_fileName.Length - 4)
             chklstModuliPersonali.Items.Add(str_fileName)
             ' Every item added so far comes from a .mdl file, and its name occurs in its own path,
@@ -1251,7 +1251,7 @@ Public Class Impostazioni
         ' both .mdl and .md_ appears twice.
         Dim y As Integer
         For y = 0 To col_files.Count - 1
-            str_fileName = col_files(y).Substring(col_files(y).LastIndexOf("\") + 1)
+            str_fileName = Path.GetFileName(col_files(y))
             str_fileName = str_fileName.Remove(str_fileName.Length - 4)
             chklstModuliPersonali.Items.Add(str_fileName)
         Next y

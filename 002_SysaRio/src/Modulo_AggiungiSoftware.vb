@@ -106,7 +106,9 @@ Module Modulo_AggiungiSoftware
     ''' <summary>
     ''' Replaces the first matching known folder with its placeholder. Only one folder is replaced,
     ''' and a path matching none comes back unchanged. Contains and Replace are case-sensitive, so a
-    ''' path in a different case is not converted. Nothing as input throws.
+    ''' path in a different case is not converted. Nothing as input throws. Folders this system
+    ''' lacks (Program Files and Windows are empty under Mono) are skipped, since every path
+    ''' contains an empty string and Replace refuses one.
     ''' </summary>
     Public Function PercorsoGenerico(ByVal PercorsoFileIngresso As String) As String
         Dim PercorsoUscita As String
@@ -114,20 +116,20 @@ Module Modulo_AggiungiSoftware
         ' Program Files (x86) must be tested before Program Files. With ProgramFiles = "C:\Program
         ' Files", the path "C:\Program Files (x86)\App" also contains it and would become
         ' "%PROGRAMFILES% (x86)\App".
-        If PercorsoFileIngresso.Contains(Environment.GetFolderPath(Environment.SpecialFolder.ProgramFilesX86)) = True Then
+        If Environment.GetFolderPath(Environment.SpecialFolder.ProgramFilesX86) <> "" AndAlso PercorsoFileIngresso.Contains(Environment.GetFolderPath(Environment.SpecialFolder.ProgramFilesX86)) = True Then
             If Environment.Is64BitOperatingSystem = True Then
                 PercorsoUscita = PercorsoFileIngresso.Replace(Environment.GetFolderPath(Environment.SpecialFolder.ProgramFilesX86), "%PROGRAMFILES86%")
             Else
                 PercorsoUscita = PercorsoFileIngresso.Replace(Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles), "%PROGRAMFILES%")
             End If
 
-        ElseIf PercorsoFileIngresso.Contains(Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles)) = True Then
+        ElseIf Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles) <> "" AndAlso PercorsoFileIngresso.Contains(Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles)) = True Then
             PercorsoUscita = PercorsoFileIngresso.Replace(Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles), "%PROGRAMFILES%")
         ElseIf PercorsoFileIngresso.Contains(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData)) = True Then
             PercorsoUscita = PercorsoFileIngresso.Replace(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "%APPROAMING%")
         ElseIf PercorsoFileIngresso.Contains(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData)) = True Then
             PercorsoUscita = PercorsoFileIngresso.Replace(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "%APPLOCAL%")
-        ElseIf PercorsoFileIngresso.Contains(Environment.GetFolderPath(Environment.SpecialFolder.Windows)) = True Then
+        ElseIf Environment.GetFolderPath(Environment.SpecialFolder.Windows) <> "" AndAlso PercorsoFileIngresso.Contains(Environment.GetFolderPath(Environment.SpecialFolder.Windows)) = True Then
             PercorsoUscita = PercorsoFileIngresso.Replace(Environment.GetFolderPath(Environment.SpecialFolder.Windows), "%WINDOWSFOLDER%")
         ElseIf PercorsoFileIngresso.Contains(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory)) = True Then
             PercorsoUscita = PercorsoFileIngresso.Replace(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory), "%DESKTOP%")
