@@ -93,7 +93,7 @@ Module TwoFolderSoftware
     ''' Picks a ring image by range: 11-25, 26-50, 51-75, 76-100. Values of 10 or below leave the
     ''' image as it is, so the first backup report of 10 changes nothing.
     ''' </summary>
-    Private Sub bw_ProgressChanged(sender As Object, e As ProgressChangedEventArgs)
+    Friend Sub bw_ProgressChanged(sender As Object, e As ProgressChangedEventArgs)
         ' Update the UI.
         If (e.ProgressPercentage > 10 And e.ProgressPercentage < 26) Then
             Backup_Restore.pbox_ProgressCircle.Image = My.Resources.Ring_11
@@ -378,7 +378,7 @@ Module TwoFolderSoftware
         End If
     End Sub
 
-    Private Sub CompressFolder(folderPath As String, zipStream As ZipOutputStream, folderOffset As Integer)
+    Friend Sub CompressFolder(folderPath As String, zipStream As ZipOutputStream, folderOffset As Integer, Optional level As Integer = 2)
 
         ' Files at this level go first, then each subfolder recursively with the same root offset,
         ' so entry names keep their subfolder path. Empty folders add no entries.
@@ -398,8 +398,8 @@ Module TwoFolderSoftware
             ' With Zip64 off, entries use the plain zip format, which cannot hold sizes over 4 GB.
             zipStream.UseZip64 = UseZip64.Off
             ' This overrides the level 3 set when the streams were opened, so every entry is
-            ' stored at level 2.
-            zipStream.SetLevel(2)
+            ' stored at level 2 unless the caller gives another.
+            zipStream.SetLevel(level)
             ' Note the zip format stores 2 second granularity
             newEntry.Size = fi.Length
             zipStream.PutNextEntry(newEntry)
@@ -417,7 +417,7 @@ Module TwoFolderSoftware
 
         For Each folder As String In folders
 
-            CompressFolder(folder, zipStream, folderOffset)
+            CompressFolder(folder, zipStream, folderOffset, level)
 
         Next
 
@@ -427,7 +427,7 @@ Module TwoFolderSoftware
     ''' The trailing separator keeps "C:\temp2\f" from matching the root "C:\temp". Case is ignored,
     ''' as in Windows paths.
     ''' </summary>
-    Private Function IsInsideFolder(baseFolder As String, targetPath As String) As Boolean
+    Friend Function IsInsideFolder(baseFolder As String, targetPath As String) As Boolean
         Dim root As String = Path.GetFullPath(If(String.IsNullOrEmpty(baseFolder), ".", baseFolder))
         If Not root.EndsWith(Path.DirectorySeparatorChar.ToString()) Then
             root &= Path.DirectorySeparatorChar

@@ -56,7 +56,7 @@ Partial Module thunderbird
                 Backup_Restore.MostraInterfaccia()
                 Exit Sub
             Else
-                Estrai7Zip_Thunderbird(Backup_Restore.carica_backup.FileName)
+                Estrai7Zip_Thunderbird(Backup_Restore.carica_backup.FileName, SoftwareFolder, SoftwareFolder2)
                 If My.Settings.log_screen = True Then
                     Log.text_log.Text = LogOperazione
                     Log.text_log.Select(Log.text_log.Text.Length - 1, 0)
@@ -97,9 +97,9 @@ Partial Module thunderbird
                 ' "\*" archives the folder's contents rather than the folder itself, so extracting
                 ' with -o into the same folder puts files back in place. -bb3 makes the archiver
                 ' list every file it processes.
-                mProcess.StartInfo.Arguments = "a " & Chr(34) & DestinationFile & Chr(34) & " " & Chr(34) & MozillaThunderbirdFolder & "\*" & Chr(34) & varLevel & password & " -bb3"
+                mProcess.StartInfo.Arguments = "a " & Chr(34) & DestinationFile & Chr(34) & " " & Chr(34) & SourceFolder & "\*" & Chr(34) & varLevel & password & " -bb3"
             Else
-                mProcess.StartInfo.Arguments = "a " & Chr(34) & DestinationFile & Chr(34) & " " & Chr(34) & MozillaThunderbirdFolder & "\*" & Chr(34) & varLevel & " -bb3"
+                mProcess.StartInfo.Arguments = "a " & Chr(34) & DestinationFile & Chr(34) & " " & Chr(34) & SourceFolder & "\*" & Chr(34) & varLevel & " -bb3"
             End If
             mProcess.StartInfo.RedirectStandardOutput = True
             mProcess.StartInfo.RedirectStandardError = True
@@ -112,10 +112,11 @@ Partial Module thunderbird
             MessageBox.Show(ex.Message)
         Finally
             ' Waits while pumping messages so the form keeps repainting. The log window is filled
-            ' only after the archiver has ended.
+            ' only after the archiver has ended and, through WaitForExit, its last lines were read.
             Do Until mProcess.HasExited
                 Application.DoEvents()
             Loop
+            mProcess.WaitForExit()
             mProcess.Dispose()
             text_complete()
             Backup_Restore.MostraInterfaccia()
@@ -124,10 +125,10 @@ Partial Module thunderbird
 
     End Sub
 
-    Public Sub Estrai7Zip_Thunderbird(ByVal BackupFile As String)
+    Public Sub Estrai7Zip_Thunderbird(ByVal BackupFile As String, ByVal SoftwareFolder As String, ByVal SoftwareFolder2 As String)
 
         ' A file without a _part1/_part2 suffix is a single archive and is restored into the
-        ' roaming profile folder only.
+        ' roaming profile folder (SoftwareFolder) only.
         If BackupFile.ToLower.EndsWith("_part1.backup") = False And BackupFile.ToLower.EndsWith("_part2.backup") = False Then
 
             LogOperazione = ""
@@ -143,9 +144,9 @@ Partial Module thunderbird
                     password = " -p" & Chr(34) & Backup_Restore.txt_ArchivePassword.Text.Replace(Chr(34), "") & Chr(34)
                     ' -y answers every prompt with yes, so existing files are overwritten without
                     ' waiting for input.
-                    mprocess.StartInfo.Arguments = "x " & Chr(34) & BackupFile & Chr(34) & " -o" & Chr(34) & MozillaThunderbirdFolder & Chr(34) & " -y" & password & " -bb3"
+                    mprocess.StartInfo.Arguments = "x " & Chr(34) & BackupFile & Chr(34) & " -o" & Chr(34) & SoftwareFolder & Chr(34) & " -y" & password & " -bb3"
                 Else
-                    mprocess.StartInfo.Arguments = "x " & Chr(34) & BackupFile & Chr(34) & " -o" & Chr(34) & MozillaThunderbirdFolder & Chr(34) & " -y -bb3"
+                    mprocess.StartInfo.Arguments = "x " & Chr(34) & BackupFile & Chr(34) & " -o" & Chr(34) & SoftwareFolder & Chr(34) & " -y -bb3"
                 End If
                 mprocess.StartInfo.CreateNoWindow = False
                 mprocess.StartInfo.RedirectStandardOutput = True
@@ -201,13 +202,13 @@ Partial Module thunderbird
             If Backup_Restore.SwitchPasswordProtected.Checked = True Then
                 Dim password As String
                 password = " -p" & Chr(34) & Backup_Restore.txt_ArchivePassword.Text.Replace(Chr(34), "") & Chr(34)
-                mprocess1.StartInfo.Arguments = "x " & Chr(34) & BackupFile & Chr(34) & " -o" & Chr(34) & MozillaThunderbirdFolder & Chr(34) & " -y" & password & " -bb3"
-                ' The second part is extracted into the local profile folder, the first into the
-                ' roaming one.
-                mprocess2.StartInfo.Arguments = "x " & Chr(34) & BackupFile2 & Chr(34) & " -o" & Chr(34) & MozillaThuderbirdLocalFolder & Chr(34) & " -y" & password & " -bb3"
+                mprocess1.StartInfo.Arguments = "x " & Chr(34) & BackupFile & Chr(34) & " -o" & Chr(34) & SoftwareFolder & Chr(34) & " -y" & password & " -bb3"
+                ' The second part is extracted into the local profile folder (SoftwareFolder2), the
+                ' first into the roaming one (SoftwareFolder).
+                mprocess2.StartInfo.Arguments = "x " & Chr(34) & BackupFile2 & Chr(34) & " -o" & Chr(34) & SoftwareFolder2 & Chr(34) & " -y" & password & " -bb3"
             Else
-                mprocess1.StartInfo.Arguments = "x " & Chr(34) & BackupFile & Chr(34) & " -o" & Chr(34) & MozillaThunderbirdFolder & Chr(34) & " -y -bb3"
-                mprocess2.StartInfo.Arguments = "x " & Chr(34) & BackupFile2 & Chr(34) & " -o" & Chr(34) & MozillaThuderbirdLocalFolder & Chr(34) & " -y -bb3"
+                mprocess1.StartInfo.Arguments = "x " & Chr(34) & BackupFile & Chr(34) & " -o" & Chr(34) & SoftwareFolder & Chr(34) & " -y -bb3"
+                mprocess2.StartInfo.Arguments = "x " & Chr(34) & BackupFile2 & Chr(34) & " -o" & Chr(34) & SoftwareFolder2 & Chr(34) & " -y -bb3"
             End If
             mprocess1.StartInfo.CreateNoWindow = True
             mprocess1.StartInfo.RedirectStandardOutput = True
@@ -243,6 +244,32 @@ Partial Module thunderbird
             mprocess2.Close()
         End Try
 
+    End Sub
+
+    ''' <summary>
+    ''' The head of the log: program and version, operating system, runtime (Mono's own version
+    ''' when it runs under Mono) and the time of the job.
+    ''' </summary>
+    Public Function OttieniInfoSistema() As String
+        Dim Runtime As String = ".NET Framework " & Environment.Version.ToString()
+        Dim Mono As Type = Type.GetType("Mono.Runtime")
+        If Mono IsNot Nothing Then
+            Runtime = "Mono " & Mono.GetMethod("GetDisplayName", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).Invoke(Nothing, Nothing).ToString()
+        End If
+        Return conSoftwareName & " " & var_versione_corrente & vbCrLf &
+            "OS: " & Environment.OSVersion.VersionString & If(Environment.Is64BitOperatingSystem, " (64 bit)", " (32 bit)") & vbCrLf &
+            "Runtime: " & Runtime & vbCrLf &
+            "Date: " & DateTime.Now.ToString() & vbCrLf & vbCrLf
+    End Function
+
+    ''' <summary>
+    ''' Adds each line the archiver writes to the streams wired to it to LogOperazione. It runs on
+    ''' a reader thread; Data is Nothing once the stream has ended.
+    ''' </summary>
+    Private Sub SortOutputHandler(sendingProcess As Object, outLine As DataReceivedEventArgs)
+        If outLine.Data IsNot Nothing Then
+            LogOperazione &= outLine.Data & vbCrLf
+        End If
     End Sub
 
 End Module
