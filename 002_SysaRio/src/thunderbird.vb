@@ -1,6 +1,7 @@
 Partial Module thunderbird
 
     Dim LogOperazione As String = ""
+    Private ReadOnly BloccoLog As New Object
 
 
     Public Sub Thunderbird_Start()
@@ -133,6 +134,7 @@ Partial Module thunderbird
 
             LogOperazione = ""
             Dim mprocess As New Process
+            AddHandler mprocess.OutputDataReceived, AddressOf SortOutputHandler
 
 
             Try
@@ -162,6 +164,7 @@ Partial Module thunderbird
                 Do Until mprocess.HasExited
                     Application.DoEvents()
                 Loop
+                mprocess.WaitForExit()
                 mprocess.Dispose()
                 text_complete()
                 Backup_Restore.MostraInterfaccia()
@@ -190,6 +193,8 @@ Partial Module thunderbird
         LogOperazione = ""
         Dim mprocess1 As New Process
         Dim mprocess2 As New Process
+        AddHandler mprocess1.OutputDataReceived, AddressOf SortOutputHandler
+        AddHandler mprocess2.OutputDataReceived, AddressOf SortOutputHandler
         Dim BackupFile2 As String = BackupFile.ToLower.Replace("_part1.backup", "_part2.backup")
 
 
@@ -236,6 +241,8 @@ Partial Module thunderbird
             Do Until mprocess2.HasExited
                 Application.DoEvents()
             Loop
+            mprocess1.WaitForExit()
+            mprocess2.WaitForExit()
             mprocess1.Dispose()
             mprocess2.Dispose()
             text_complete()
@@ -264,11 +271,14 @@ Partial Module thunderbird
 
     ''' <summary>
     ''' Adds each line the archiver writes to the streams wired to it to LogOperazione. It runs on
-    ''' a reader thread; Data is Nothing once the stream has ended.
+    ''' a reader thread, one per archiver (a two-part restore runs two at once, hence the lock);
+    ''' Data is Nothing once the stream has ended.
     ''' </summary>
     Private Sub SortOutputHandler(sendingProcess As Object, outLine As DataReceivedEventArgs)
         If outLine.Data IsNot Nothing Then
-            LogOperazione &= outLine.Data & vbCrLf
+            SyncLock BloccoLog
+                LogOperazione &= outLine.Data & vbCrLf
+            End SyncLock
         End If
     End Sub
 

@@ -168,6 +168,7 @@ Public Class BackupRestoreTests
         Directory.Delete(Path.Combine(Casa, ".config", Cartella), True)
         Avvia(Programma, False, Apri(Archivio))
         Assert.Equal(Programma, File.ReadAllText(Path.Combine(Casa, ".config", Cartella, "profilo/prefs.js")))
+        Assert.Contains("- profilo/prefs.js", MyProject.Forms.Log.text_log.Text)
         MySettings.Default.log_screen = False
     End Sub
 End Class
