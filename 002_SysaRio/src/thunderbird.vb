@@ -1,4 +1,4 @@
-Partial Module thunderbird
+Module thunderbird
 
     Dim LogOperazione As String = ""
     Private ReadOnly BloccoLog As New Object
