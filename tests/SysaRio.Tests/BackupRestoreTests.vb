@@ -171,4 +171,26 @@ Public Class BackupRestoreTests
         Assert.Contains("- profilo/prefs.js", MyProject.Forms.Log.text_log.Text)
         MySettings.Default.log_screen = False
     End Sub
+    ''' <summary>A personal module backs up and restores its folder through CercaModulo.</summary>
+    <Fact>
+    Public Sub PersonalModuleIsBackedUpAndRestored()
+        Principale.Show()
+        Dim Cartella As String = Path.GetDirectoryName(CreaFile(".local/share/MyNotes/note.txt", "appunti"))
+        Dim Modulo As String = var.ZalvaraModFolder & "MyNotes.mdl"
+        Dim Ini As New fileINI.OperazioniFileINI
+        Ini.IniWrite(Modulo, "Module Info", "Software", "MyNotes")
+        Ini.IniWrite(Modulo, "Module Info", "Filename", "mynotes")
+        Ini.IniWrite(Modulo, "Module Info", "Folder", Modulo_AggiungiSoftware.PercorsoGenerico(Cartella))
+        Modulo_AggiungiSoftware.CaricaModuli()
+        Try
+            Dim Archivio As String = Path.Combine(Casa, "MyNotes.backup")
+            Avvia("MyNotes", True, Salva(Archivio))
+            Directory.Delete(Cartella, True)
+            Avvia("MyNotes", False, Apri(Archivio))
+            Assert.Equal("appunti", File.ReadAllText(Path.Combine(Cartella, "note.txt")))
+        Finally
+            File.Delete(Modulo)
+            Principale.combo_software.Items.Remove("MyNotes")
+        End Try
+    End Sub
 End Class
