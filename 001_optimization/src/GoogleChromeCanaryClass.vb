@@ -1,15 +1,6 @@
 ''' <summary>
-''' Folders and sizes of Google Chrome Canary.
-''' Every path and size starts as an empty string, so a new instance holds no Nothing values.
+''' Folders and sizes of Google Chrome Canary: the same fields as Google Chrome's.
 ''' </summary>
 Public Class GoogleChromeCanaryClass
-    Public Version As String = ""
-    Public LocalProfileFolder As String = ""
-    Public LocalProfileFolderSize As String = ""
-    Public CacheFolder As String = ""
-    Public CacheFolderSize As String = ""
-    Public ApplicationCacheFolder As String = ""
-    Public ApplicationCacheFolderSize As String = ""
-    Public MediaCacheFolder As String = ""
-    Public MediaCacheFolderSize As String = ""
+    Inherits GoogleChromeClass
 End Class
