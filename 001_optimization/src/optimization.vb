@@ -224,11 +224,11 @@ Public Class optimization
     End Function
 
     ''' <summary>
-    ''' Size of a folder and all its subfolders as text, in the format of the program's
-    ''' FormattaDimensione: "0 Bytes" when the folder is empty or missing, else bytes up to 1 KB and
-    ''' then KB, MB, GB or TB rounded to two decimals.
+    ''' Size of a folder and all its subfolders as text: "0 Bytes" when the folder is empty or
+    ''' missing, else bytes up to 1 KB and then KB, MB, GB or TB rounded to two decimals. The
+    ''' program's main window measures profile folders with it too.
     ''' </summary>
-    Private Function Dimensione(ByVal Cartella As String) As String
+    Public Shared Function Dimensione(ByVal Cartella As String) As String
         Dim Totale As Long = 0
         If Cartella <> "" AndAlso Directory.Exists(Cartella) Then
             Try

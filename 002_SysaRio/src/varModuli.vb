@@ -79,31 +79,7 @@ Module varModuli
     ''' on a worker thread.
     ''' </summary>
     Public Function CalcolaDimensioniCartellaThread(ByVal Cartella As String) As String
-        Dim Conteggio As Task(Of Long) = Task.Run(Function() DimensioneCartella(Cartella))
-        Return FormattaDimensione(Conteggio.Result)
-    End Function
-
-    Private Function DimensioneCartella(ByVal Cartella As String) As Long
-        If String.IsNullOrEmpty(Cartella) OrElse Not Directory.Exists(Cartella) Then Return 0
-        Dim Totale As Long = 0
-        Try
-            For Each f As String In Directory.EnumerateFiles(Cartella, "*", SearchOption.AllDirectories)
-                Totale += New FileInfo(f).Length
-            Next
-        Catch ex As Exception
-        End Try
-        Return Totale
-    End Function
-
-    Public Function FormattaDimensione(ByVal Bytes As Long) As String
-        Dim Unita As String() = {"Bytes", "KB", "MB", "GB", "TB"}
-        Dim Valore As Double = Bytes
-        Dim i As Integer = 0
-        While Valore >= 1024 AndAlso i < Unita.Length - 1
-            Valore /= 1024
-            i += 1
-        End While
-        Return If(i = 0, Bytes & " Bytes", Math.Round(Valore, 2) & " " & Unita(i))
+        Return Task.Run(Function() optimization.optimization.Dimensione(Cartella)).Result
     End Function
 
     ''' <summary>
