@@ -1,5 +1,4 @@
 Imports ICSharpCode.SharpZipLib.Zip
-Imports ICSharpCode.SharpZipLib.Core
 
 Namespace Global.migration
     ''' <summary>
@@ -81,21 +80,13 @@ Namespace Global.migration
                     Try
                         ' Closing the stream writes the comment and the archive's directory.
                         Using Flusso
-                            Flusso.SetLevel(3)
                             If Not String.IsNullOrEmpty(Password) Then
                                 Flusso.Password = Password
                             End If
-                            Flusso.SetComment(BrowserDestinazione)
                             ' Entry names are relative to the temporary folder, as the backup writes them.
-                            For Each FileTemp As String In IO.Directory.GetFiles(CartellaTemp, "*", IO.SearchOption.AllDirectories)
-                                Dim Voce As New ZipEntry(ZipEntry.CleanName(FileTemp.Substring(CartellaTemp.Length)))
-                                Voce.DateTime = IO.File.GetLastWriteTime(FileTemp)
-                                Flusso.PutNextEntry(Voce)
-                                Using Lettore As IO.Stream = IO.File.OpenRead(FileTemp)
-                                    StreamUtils.Copy(Lettore, Flusso, New Byte(4095) {})
-                                End Using
-                                Flusso.CloseEntry()
-                            Next
+                            SysaRio.TwoFolderSoftware.CompressFolder(CartellaTemp, Flusso, CartellaTemp.Length, 3)
+                            ' Set after CompressFolder, which sets its own module's name as comment.
+                            Flusso.SetComment(BrowserDestinazione)
                         End Using
                         StatoConversione = 6
                     Catch ex As Exception
