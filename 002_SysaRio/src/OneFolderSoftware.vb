@@ -43,7 +43,7 @@ Module Module_7Zip
         software_name = SoftwareName
         Module_7Zip.softwareFolder = SoftwareFolder
 
-        For Each p In Process.GetProcesses()
+        For Each p In Process.GetProcessesByName(Filename)
             If UCase(p.ProcessName) = UCase(Filename) Then
                 If Backup_Restore.radio_backup.Checked Then
                     MessageBox.Show(var_lingua_errore3 & " " & SoftwareName & " " & var_lingua_errore4)

@@ -311,7 +311,7 @@ Module TwoFolderSoftware
         local_folder = TwoFolderSoftwareSecondFolder
         Dim softwareFolderPath As String = TwoFolderSoftwareFolder
 
-        For Each p In System.Diagnostics.Process.GetProcesses()
+        For Each p In System.Diagnostics.Process.GetProcessesByName(TwoFolderSoftwareFilename)
 
             ' ProcessName has no ".exe", so TwoFolderSoftwareFilename must be given without the
             ' extension; the compare ignores case. Any running match stops both backup and

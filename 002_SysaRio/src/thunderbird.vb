@@ -20,7 +20,7 @@ Module thunderbird
         ' DateFormat setting.
         Backup_Restore.SaveFileDialog1.FileName = varSoftware & CreaDataSalvataggio(My.Settings.DateFormat)
         'Stop if the .exe file is already running
-        Dim mProcess As Process() = Process.GetProcesses
+        Dim mProcess As Process() = Process.GetProcessesByName(Filename)
         Dim intX As Integer
         For intX = 0 To mProcess.Length - 1
             ' ProcessName has no ".exe" extension, so Filename must be given without it. The

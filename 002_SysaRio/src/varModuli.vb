@@ -94,11 +94,11 @@ Module varModuli
             Case "google chrome canary" : Impostazione = "canary_path" : Eseguibile = "chrome.exe" : Cartelle = {"%APPLOCAL%\Google\Chrome SxS\Application"}
             Case "comodo dragon" : Impostazione = "dragon_path" : Eseguibile = "dragon.exe" : Cartelle = {"%PROGRAMFILES86%\Comodo\Dragon", "%PROGRAMFILES%\Comodo\Dragon"}
             Case "epic privacy browser" : Impostazione = "epic_path" : Eseguibile = "epic.exe" : Cartelle = {"%APPLOCAL%\Epic Privacy Browser\Application"}
-            Case "mozilla firefox" : Impostazione = "firefox_path" : Eseguibile = "firefox.exe" : Cartelle = {"%PROGRAMFILES%\Mozilla Firefox", "%PROGRAMFILES86%\Mozilla Firefox"}
+            Case "mozilla firefox" : Impostazione = "" : Eseguibile = "firefox.exe" : Cartelle = {"%PROGRAMFILES%\Mozilla Firefox", "%PROGRAMFILES86%\Mozilla Firefox"}
             Case "maxthon" : Impostazione = "maxthon_path" : Eseguibile = "Maxthon.exe" : Cartelle = {"%APPLOCAL%\Maxthon\Application", "%PROGRAMFILES86%\Maxthon\Bin"}
-            Case "opera" : Impostazione = "opera_path" : Eseguibile = "opera.exe" : Cartelle = {"%APPLOCAL%\Programs\Opera", "%PROGRAMFILES%\Opera", "%PROGRAMFILES86%\Opera"}
+            Case "opera" : Impostazione = "" : Eseguibile = "opera.exe" : Cartelle = {"%APPLOCAL%\Programs\Opera", "%PROGRAMFILES%\Opera", "%PROGRAMFILES86%\Opera"}
             Case "palemoon" : Impostazione = "palemoon_path" : Eseguibile = "palemoon.exe" : Cartelle = {"%PROGRAMFILES%\Pale Moon", "%PROGRAMFILES86%\Pale Moon"}
-            Case "tor browser" : Impostazione = "torbrowser_path" : Eseguibile = "firefox.exe" : Cartelle = {"%DESKTOP%\Tor Browser\Browser"}
+            Case "tor browser" : Impostazione = "" : Eseguibile = "firefox.exe" : Cartelle = {"%DESKTOP%\Tor Browser\Browser"}
             Case "vivaldi" : Impostazione = "vivaldi_path" : Eseguibile = "vivaldi.exe" : Cartelle = {"%APPLOCAL%\Vivaldi\Application", "%PROGRAMFILES%\Vivaldi\Application", "%PROGRAMFILES86%\Vivaldi\Application"}
             Case "mozilla thunderbird" : Impostazione = "thunderbird_path" : Eseguibile = "thunderbird.exe" : Cartelle = {"%PROGRAMFILES%\Mozilla Thunderbird", "%PROGRAMFILES86%\Mozilla Thunderbird"}
             Case "srware iron" : Impostazione = "srwareiron_path" : Eseguibile = "chrome.exe" : Cartelle = {"%PROGRAMFILES%\SRWare Iron (64-Bit)", "%PROGRAMFILES86%\SRWare Iron"}

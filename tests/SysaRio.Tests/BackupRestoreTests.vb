@@ -123,7 +123,8 @@ Public Class BackupRestoreTests
         Avvia("Google Chrome", True, Salva(Archivio))
         Messaggi.Clear()
         Avvia("Vivaldi", False, Apri(Archivio))
-        Assert.Equal({lang_selector.varLingua_SoftwareErrato}, Messaggi)
+        Assert.Equal({String.Format(lang_selector.varLingua_SoftwareErrato, "Vivaldi", "Google Chrome")}, Messaggi)
+        Assert.True(Messaggi(0).Contains("Vivaldi") AndAlso Messaggi(0).Contains("Google Chrome"))
         Assert.False(File.Exists(Path.Combine(varModuli.VivaldiFolder, "Default/Bookmarks")))
     End Sub
 

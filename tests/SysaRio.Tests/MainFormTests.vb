@@ -14,4 +14,16 @@ Public Class MainFormTests
         Assert.Equal("Avvia", Principale.btn_avvia.Text)
         Assert.Equal("&Opzioni", Principale.menu_opzioni.Text)
     End Sub
+
+    <Fact>
+    Public Sub EveryListedProgramCanBePicked()
+        Dim Principale As Backup_Restore = MyProject.Forms.Backup_Restore
+        Principale.Show()
+        Dim Iniziale As Integer = Principale.combo_software.SelectedIndex
+        For Indice As Integer = 0 To Principale.combo_software.Items.Count - 1
+            Principale.combo_software.SelectedIndex = Indice
+            Assert.Equal(Principale.combo_software.Items(Indice).ToString(), Principale.lblSoftwareName.Text)
+        Next
+        Principale.combo_software.SelectedIndex = Iniziale
+    End Sub
 End Class
