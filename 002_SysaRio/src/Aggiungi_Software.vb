@@ -18,7 +18,7 @@ Public Class Aggiungi_Software
         Dim percorsoini As String = ""
         'verifica se esite il file portable.txt ed in caso affermativo utilizza la cartella dati dell'applicativo
         'altrimenti salva nella cartella dati dell'utente corrente
-        If My.Computer.FileSystem.FileExists(My.Application.Info.DirectoryPath & "portable.txt") Then
+        If My.Computer.FileSystem.FileExists(System.IO.Path.Combine(My.Application.Info.DirectoryPath, "portable.txt")) Then
             percorsoini = ZalvaraPortableModFolder
         Else
             percorsoini = ZalvaraModFolder

@@ -440,11 +440,12 @@ Public Class Backup_Restore
                 CercaModulo(combo_software.Text)
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, var_lingua_errore, MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MostraInterfaccia()
         End Try
 
         ' This runs after every attempt that passed validation, even when the Catch above
-        ' swallowed an error. Turning the switch off raises CheckedChanged, which clears, disables
+        ' reported an error. Turning the switch off raises CheckedChanged, which clears, disables
         ' and collapses the password box, so each protected job needs the password typed again.
         ' var_passwordArchivio already holds its own reference to the text, so clearing the box
         ' does not change it. This line is not reached when validation fails, so the switch and
@@ -920,6 +921,9 @@ Public Class Backup_Restore
                 pbox_Icona.Image = My.Resources.Operazione
                 lbl_SoftwareHomePage.Text = String.Format(varLingua_NoWebsite, combo_software.Text)
                 lbl_SoftwareHomePage.Tag = Nothing
+                lblProfileFolder.Text = varLingua_Profile & ": "
+                lblProfileFolder.Tag = ""
+                lblFolderSize.Text = varLingua_Size & ": "
         End Select
         ' Each Case above sets lblProfileFolder.Text before its Tag, so the TextChanged handler
         ' has already set the tooltip from the previous Tag. This call runs after the new Tag is

@@ -794,24 +794,30 @@ Public Class Impostazioni
             My.Settings.DateFormat = 0
         End If
 
-        If chkLaunchAtWindowsStart.Checked = True Then 'crea la chiave di registro o elimina
-            My.Settings.LaunchAtStartup = True
-            ' Writes under HKEY_LOCAL_MACHINE, which needs administrator rights. Without them
-            ' SetValue throws, and the rest of the save, including Me.Close, is skipped, while
-            ' LaunchAtStartup is already True in memory. The path is wrapped in quotes so a folder
-            ' with spaces stays one command.
-            My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\Software\Microsoft\Windows\CurrentVersion\Run", "SysaRio", """" + Application.ExecutablePath + """", RegistryValueKind.String)
-        Else
-            ' The stored flag is cleared only when the Run value exists. If the value is already
-            ' absent, LaunchAtStartup keeps its previous value.
-            If My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\Software\Microsoft\Windows\CurrentVersion\Run", "SysaRio", Nothing) IsNot Nothing Then
+        Try
+            If chkLaunchAtWindowsStart.Checked = True Then 'crea la chiave di registro o elimina
+                My.Settings.LaunchAtStartup = True
+                ' Writes under HKEY_LOCAL_MACHINE, which needs administrator rights. Without them
+                ' SetValue throws; the Catch below tells the user and the rest of the save goes on.
+                ' The path is wrapped in quotes so a folder with spaces stays one command.
+                My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\Software\Microsoft\Windows\CurrentVersion\Run", "SysaRio", """" + Application.ExecutablePath + """", RegistryValueKind.String)
+            Else
+                ' The stored flag is cleared whether or not the Run value exists.
                 My.Settings.LaunchAtStartup = False
-                ' DeleteValue is told to throw on a missing value, and the GetValue test above is
-                ' what keeps that from happening. Opening the key writable also needs write access
-                ' to HKEY_LOCAL_MACHINE.
-                My.Computer.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True).DeleteValue("SysaRio", True)
+                If My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\Software\Microsoft\Windows\CurrentVersion\Run", "SysaRio", Nothing) IsNot Nothing Then
+                    ' DeleteValue is told to throw on a missing value, and the GetValue test above is
+                    ' what keeps that from happening. Opening the key writable also needs write access
+                    ' to HKEY_LOCAL_MACHINE.
+                    Using ChiaveRun As RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True)
+                        ChiaveRun.DeleteValue("SysaRio", True)
+                    End Using
+                End If
             End If
-        End If
+        Catch ex As Exception
+            ' The Run value stayed as it was, and the flag follows it.
+            My.Settings.LaunchAtStartup = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\Software\Microsoft\Windows\CurrentVersion\Run", "SysaRio", Nothing) IsNot Nothing
+            MessageBox.Show(varLinguaErroreAmministrazione, var_lingua_errore, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
 
         If chk_CheckUpdateOnLaunch.Checked = True Then
             My.Settings.check_updates_on_launch = True
@@ -1215,7 +1221,7 @@ Public Class Impostazioni
         ' same test is repeated in every method that touches module files, so they must stay
         ' identical. Elsewhere the folder is joined to file names by plain concatenation, so it
         ' has to end with a backslash.
-        If My.Computer.FileSystem.FileExists(My.Application.Info.DirectoryPath & "portable.txt") Then
+        If My.Computer.FileSystem.FileExists(System.IO.Path.Combine(My.Application.Info.DirectoryPath, "portable.txt")) Then
             ZalvaraModFolder = var.ZalvaraPortableModFolder
         Else
             ZalvaraModFolder = var.ZalvaraModFolder
@@ -1259,9 +1265,9 @@ Public Class Impostazioni
 
     ''' <summary>
     ''' Applies the check marks by renaming: checked items must end in .mdl and unchecked ones in
-    ''' .md_. RenameFile takes only the new name, not a path. The whole loop sits inside one Try
-    ''' with an empty Catch, so the first rename that fails (missing source, name clash, file in
-    ''' use) silently ends processing of the remaining items.
+    ''' .md_. RenameFile takes only the new name, not a path. The whole loop sits inside one Try,
+    ''' so the first rename that fails (missing source, name clash, file in use) ends processing of
+    ''' the remaining items, and its error is shown.
     ''' </summary>
     Private Sub SalvataggioModuliPersonali()
         Dim Filename As String
@@ -1269,7 +1275,7 @@ Public Class Impostazioni
 
         ' Same folder choice as AttivazioneModuliPersonali. The two must agree, or the renames
         ' look in a different folder from the one that was listed.
-        If My.Computer.FileSystem.FileExists(My.Application.Info.DirectoryPath & "portable.txt") Then
+        If My.Computer.FileSystem.FileExists(System.IO.Path.Combine(My.Application.Info.DirectoryPath, "portable.txt")) Then
             ZalvaraModFolder = var.ZalvaraPortableModFolder
         Else
             ZalvaraModFolder = var.ZalvaraModFolder
@@ -1296,6 +1302,7 @@ Public Class Impostazioni
             End If
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, var_lingua_errore, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -1351,7 +1358,7 @@ Public Class Impostazioni
         If chklstModuliPersonali.SelectedItems.Count > 0 Then
             Dim ZalvaraModFolder As String = ""
 
-            If My.Computer.FileSystem.FileExists(My.Application.Info.DirectoryPath & "portable.txt") Then
+            If My.Computer.FileSystem.FileExists(System.IO.Path.Combine(My.Application.Info.DirectoryPath, "portable.txt")) Then
                 ZalvaraModFolder = var.ZalvaraPortableModFolder
             Else
                 ZalvaraModFolder = var.ZalvaraModFolder
@@ -1385,7 +1392,7 @@ Public Class Impostazioni
         If chklstModuliPersonali.SelectedItems.Count > 0 Then
             Dim ZalvaraModFolder As String = ""
 
-            If My.Computer.FileSystem.FileExists(My.Application.Info.DirectoryPath & "portable.txt") Then
+            If My.Computer.FileSystem.FileExists(System.IO.Path.Combine(My.Application.Info.DirectoryPath, "portable.txt")) Then
                 ZalvaraModFolder = var.ZalvaraPortableModFolder
             Else
                 ZalvaraModFolder = var.ZalvaraModFolder

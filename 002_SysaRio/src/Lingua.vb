@@ -19,7 +19,7 @@ Public Class Lingua
 
                 For i As Integer = 0 To fileElenco.Count - 1
                     parseFile.Load(fileElenco(i))
-                    ' Each file needs a lang_name element, or the error lands in the empty Catch
+                    ' Each file needs a lang_name element, or the error is shown by the Catch
                     ' and the remaining files are not listed.
                     combo_scelta_lingua.Items.Add(parseFile.GetElementsByTagName("lang_name").Item(0).InnerText)
 
@@ -37,6 +37,7 @@ Public Class Lingua
                 MessageBox.Show("No translation found, re-install Zalvara Backup & Restore", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, var_lingua_errore, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         ' Moving the label onto the bar lets its transparent background show the bar colour, and
         ' its location becomes relative to the bar.

@@ -1,7 +1,7 @@
 Public Class Log
 
     Private Sub btn_CopyToClipboard_Click(sender As Object, e As EventArgs) Handles btn_CopyToClipboard.Click
-        Clipboard.SetText(text_log.Text)
+        If text_log.Text <> "" Then Clipboard.SetText(text_log.Text)
     End Sub
 
     Private Sub btn_ExportToTxt_Click(sender As Object, e As EventArgs) Handles btn_ExportToTxt.Click

@@ -44,6 +44,8 @@ Public Class Migrazione
                 CaricaDatiBrowserMigrazione("Google Chrome", var.BrowserChrome)
             Case "Comodo Dragon"
                 CaricaDatiBrowserMigrazione("Comodo Dragon", var.BrowserChrome)
+            Case "Comodo Chromium Secure"
+                CaricaDatiBrowserMigrazione("Comodo Chromium Secure", var.BrowserChrome)
             Case "PaleMoon"
                 CaricaDatiBrowserMigrazione("PaleMoon", var.BrowserFirefox)
             Case "Google Chrome Canary"
@@ -170,7 +172,7 @@ Public Class Migrazione
         If My.Settings.IridiumBrowser = True Then
             cmbMigrationSource.Items.Add("Iridium Browser")
         End If
-        If My.Settings.IridiumBrowser = True Then
+        If My.Settings.CCleanerBrowser = True Then
             cmbMigrationSource.Items.Add("CCleaner Browser")
         End If
         If My.Settings.LibreWolf = True Then
@@ -179,13 +181,13 @@ Public Class Migrazione
         If My.Settings.NaverWhale = True Then
             cmbMigrationSource.Items.Add("Naver Whale")
         End If
-        If My.Settings.NaverWhale = True Then
+        If My.Settings.EdgeChromium = True Then
             cmbMigrationSource.Items.Add("Microsoft Edge")
         End If
-        If My.Settings.NaverWhale = True Then
+        If My.Settings.EdgeChromiumBeta = True Then
             cmbMigrationSource.Items.Add("Microsoft Edge Beta")
         End If
-        If My.Settings.NaverWhale = True Then
+        If My.Settings.EdgeCanary = True Then
             cmbMigrationSource.Items.Add("Microsoft Edge Canary")
         End If
         If My.Settings.Supermium = True Then
@@ -336,7 +338,7 @@ Public Class Migrazione
 
     ''' <summary>
     ''' Copies the source backup to the destination path and notifies with the destination browser's
-    ''' logo. The timer is stopped right after the copy, so it does not go on polling
+    ''' logo, or tells a failed copy with the error icon. Either way the timer is stopped, so it does not go on polling
     ''' StatoConversione.
     ''' </summary>
     Private Sub NuovaMigrazione()
@@ -428,6 +430,11 @@ Public Class Migrazione
             NotificaPopup.Show()
             AttivaElementi()
         Catch ex As Exception
+            TimerMigrazione.Stop()
+            TimerMigrazione.Enabled = False
+            Dim NotificaPopup As New ToastNotification(lang_selector.var_lingua_errore, ex.Message, My.Resources.Resources.error_icon)
+            NotificaPopup.Show()
+            AttivaElementi()
         End Try
     End Sub
 
@@ -470,7 +477,7 @@ Public Class Migrazione
             Case 99
                 TimerMigrazione.Stop()
                 TimerMigrazione.Enabled = False
-                Dim NotificaPopup As New ToastNotification(lang_selector.var_lingua_errore, lang_selector.varLinguaMigrazioneCompleta, My.Resources.Resources.error_icon)
+                Dim NotificaPopup As New ToastNotification(lang_selector.var_lingua_notice, lang_selector.varLinguaMigrazioneCompleta, My.Resources.logo150_2024)
                 NotificaPopup.Show()
                 AttivaElementi()
             ' Codes 3 to 6, like any unlisted value, mean the conversion is still running, so

@@ -97,7 +97,9 @@ Module Modulo_AggiungiSoftware
 
             End If
         Catch ex As Exception
-
+            ' Any failure ends the loop, so modules after the failing one are not archived.
+            MessageBox.Show(ex.Message)
+            Backup_Restore.MostraInterfaccia()
         End Try
 
     End Sub

@@ -81,7 +81,7 @@ Public Class ToastNotification
 
     Private Sub ToastNotification_Load(sender As Object, e As EventArgs) Handles Me.Load
         ' Plays a 300 ms animation when the form loads.
-        AnimateWindow(Me.Handle, 300, 327688)
+        AnimateWindow(Me.Handle, 300, 393224)
     End Sub
 
     ''' <summary>

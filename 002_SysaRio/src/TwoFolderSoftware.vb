@@ -46,47 +46,54 @@ Module TwoFolderSoftware
             Dim streamCountRoaming As FileStream = File.Create(System.Environment.GetFolderPath(System.Environment.SpecialFolder.ApplicationData) & "\Zalvara\Backup & Restore\temp\roaming.zip")
 
 
-            Dim compressedStream As ZipOutputStream = New ZipOutputStream(streamCount)
-            Dim compressedStreamLocal As ZipOutputStream = New ZipOutputStream(streamCountLocal)
-            Dim compressedStreamRoaming As ZipOutputStream = New ZipOutputStream(streamCountRoaming)
+            ' The file streams are closed in Finally as well, so a failure part-way leaves no file locked.
+            Try
+                Dim compressedStream As ZipOutputStream = New ZipOutputStream(streamCount)
+                Dim compressedStreamLocal As ZipOutputStream = New ZipOutputStream(streamCountLocal)
+                Dim compressedStreamRoaming As ZipOutputStream = New ZipOutputStream(streamCountRoaming)
 
-            compressedStream.SetLevel(3) 'Move between 1-9 for compression 
-            compressedStreamLocal.SetLevel(3) 'Move between 1-9 for compression 
-            compressedStreamRoaming.SetLevel(3) 'Move between 1-9 for compression 
-            ' Only the outer archive gets the password; local.zip and roaming.zip sit inside it
-            ' without their own.
-            compressedStream.Password = var_passwordArchivio
+                compressedStream.SetLevel(3) 'Move between 1-9 for compression 
+                compressedStreamLocal.SetLevel(3) 'Move between 1-9 for compression 
+                compressedStreamRoaming.SetLevel(3) 'Move between 1-9 for compression 
+                ' Only the outer archive gets the password; local.zip and roaming.zip sit inside it
+                ' without their own.
+                compressedStream.Password = var_passwordArchivio
 
-            worker.ReportProgress(10) 'Report progress to the UI 
-            ' The offset skips the root path and its separator, so entry names are relative:
-            ' "C:\Data" gives 7 + 1 = 8 and "C:\Data\a.txt" becomes "a.txt"; with "C:\Data\" it is
-            ' 8 + 0.
-            Dim folderOffsetExe As Integer = softwareFolder.Length + (If((softwareFolder.EndsWith("\")), 0, 1))
-            Dim folderOffsetLocal As Integer = local_folder.Length + (If((local_folder.EndsWith("\")), 0, 1))
-            Dim folderOffsetRoaming As Integer = roaming_folder.Length + (If((roaming_folder.EndsWith("\")), 0, 1))
-            CompressFolder(local_folder, compressedStreamLocal, folderOffsetLocal)
-            worker.ReportProgress(30) 'Report progress to the UI 
-            ' The owner flag makes Close also close the FileStream, so the file is released before
-            ' it is zipped into the outer archive and deleted.
-            compressedStreamLocal.IsStreamOwner = True
-            compressedStreamLocal.Close()
+                worker.ReportProgress(10) 'Report progress to the UI 
+                ' The offset skips the root path and its separator, so entry names are relative:
+                ' "C:\Data" gives 7 + 1 = 8 and "C:\Data\a.txt" becomes "a.txt"; with "C:\Data\" it is
+                ' 8 + 0.
+                Dim folderOffsetExe As Integer = softwareFolder.Length + (If((softwareFolder.EndsWith("\")), 0, 1))
+                Dim folderOffsetLocal As Integer = local_folder.Length + (If((local_folder.EndsWith("\")), 0, 1))
+                Dim folderOffsetRoaming As Integer = roaming_folder.Length + (If((roaming_folder.EndsWith("\")), 0, 1))
+                CompressFolder(local_folder, compressedStreamLocal, folderOffsetLocal)
+                worker.ReportProgress(30) 'Report progress to the UI 
+                ' The owner flag makes Close also close the FileStream, so the file is released before
+                ' it is zipped into the outer archive and deleted.
+                compressedStreamLocal.IsStreamOwner = True
+                compressedStreamLocal.Close()
 
-            CompressFolder(roaming_folder, compressedStreamRoaming, folderOffsetRoaming)
-            worker.ReportProgress(50) 'Report progress to the UI 
-            compressedStreamRoaming.IsStreamOwner = True
-            compressedStreamRoaming.Close()
+                CompressFolder(roaming_folder, compressedStreamRoaming, folderOffsetRoaming)
+                worker.ReportProgress(50) 'Report progress to the UI 
+                compressedStreamRoaming.IsStreamOwner = True
+                compressedStreamRoaming.Close()
 
-            ' The outer archive is built from the temp folder, which by now holds only the closed
-            ' local.zip and roaming.zip, so both inner archives must be finished before this call.
-            CompressFolder(softwareFolder, compressedStream, folderOffsetExe)
-            worker.ReportProgress(80) 'Report progress to the UI 
-            compressedStream.IsStreamOwner = True
-            compressedStream.Close()
+                ' The outer archive is built from the temp folder, which by now holds only the closed
+                ' local.zip and roaming.zip, so both inner archives must be finished before this call.
+                CompressFolder(softwareFolder, compressedStream, folderOffsetExe)
+                worker.ReportProgress(80) 'Report progress to the UI 
+                compressedStream.IsStreamOwner = True
+                compressedStream.Close()
 
-            'Delete temp local.zip and roaming.zip
-            My.Computer.FileSystem.DeleteFile(System.Environment.GetFolderPath(System.Environment.SpecialFolder.ApplicationData) & "\Zalvara\Backup & Restore\temp\local.zip", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently, FileIO.UICancelOption.DoNothing)
-            My.Computer.FileSystem.DeleteFile(System.Environment.GetFolderPath(System.Environment.SpecialFolder.ApplicationData) & "\Zalvara\Backup & Restore\temp\roaming.zip", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently, FileIO.UICancelOption.DoNothing)
-            worker.ReportProgress(100) 'Report progress to the UI 
+                'Delete temp local.zip and roaming.zip
+                My.Computer.FileSystem.DeleteFile(System.Environment.GetFolderPath(System.Environment.SpecialFolder.ApplicationData) & "\Zalvara\Backup & Restore\temp\local.zip", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently, FileIO.UICancelOption.DoNothing)
+                My.Computer.FileSystem.DeleteFile(System.Environment.GetFolderPath(System.Environment.SpecialFolder.ApplicationData) & "\Zalvara\Backup & Restore\temp\roaming.zip", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently, FileIO.UICancelOption.DoNothing)
+                worker.ReportProgress(100) 'Report progress to the UI 
+            Finally
+                streamCount.Close()
+                streamCountLocal.Close()
+                streamCountRoaming.Close()
+            End Try
         End If
     End Sub
     ''' <summary>
@@ -261,9 +268,13 @@ Module TwoFolderSoftware
                     backupZip.IsStreamOwner = True
                     'Makes close also shut the underlying stream
                     backupZip.Close()
+                End If
+                If zipFileLocal IsNot Nothing Then
                     zipFileLocal.IsStreamOwner = True
                     'Makes close also shut the underlying stream
                     zipFileLocal.Close()
+                End If
+                If zipFileRoaming IsNot Nothing Then
                     zipFileRoaming.IsStreamOwner = True
                     'Makes close also shut the underlying stream
                     zipFileRoaming.Close()
@@ -337,15 +348,18 @@ Module TwoFolderSoftware
                             ' Start the asynchronous operation.
                             softwareFolder = System.Environment.GetFolderPath(System.Environment.SpecialFolder.ApplicationData) & "\Zalvara\Backup & Restore\temp\"
                             filename = Backup_Restore.SaveFileDialog1.FileName
+                            ' Leftovers of an earlier run are deleted before the worker creates the files anew.
+                            If My.Computer.FileSystem.FileExists(System.Environment.GetFolderPath(System.Environment.SpecialFolder.ApplicationData) & "\Zalvara\Backup & Restore\temp\local.zip") Then My.Computer.FileSystem.DeleteFile(System.Environment.GetFolderPath(System.Environment.SpecialFolder.ApplicationData) & "\Zalvara\Backup & Restore\temp\local.zip", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently, FileIO.UICancelOption.DoNothing)
+                            If My.Computer.FileSystem.FileExists(System.Environment.GetFolderPath(System.Environment.SpecialFolder.ApplicationData) & "\Zalvara\Backup & Restore\temp\roaming.zip") Then My.Computer.FileSystem.DeleteFile(System.Environment.GetFolderPath(System.Environment.SpecialFolder.ApplicationData) & "\Zalvara\Backup & Restore\temp\roaming.zip", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently, FileIO.UICancelOption.DoNothing)
                             bw.RunWorkerAsync()
-                            My.Computer.FileSystem.DeleteFile(System.Environment.GetFolderPath(System.Environment.SpecialFolder.ApplicationData) & "\Zalvara\Backup & Restore\temp\local.zip", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently, FileIO.UICancelOption.DoNothing)
-                            My.Computer.FileSystem.DeleteFile(System.Environment.GetFolderPath(System.Environment.SpecialFolder.ApplicationData) & "\Zalvara\Backup & Restore\temp\roaming.zip", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently, FileIO.UICancelOption.DoNothing)
                         End If
                     Else
                         Backup_Restore.MostraInterfaccia()
                     End If
                 Catch ex As Exception
                     Console.Error.WriteLine("exception: {0}", ex.ToString())
+                    MessageBox.Show(ex.Message, var_lingua_errore, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Backup_Restore.MostraInterfaccia()
                 End Try
             ElseIf Backup_Restore.radio_ripristino.Checked = True Then 'ripristino backup 
                 Try
@@ -365,6 +379,8 @@ Module TwoFolderSoftware
                     End If
                 Catch ex As Exception
                     Console.Error.WriteLine("exception: {0}", ex.ToString())
+                    MessageBox.Show(ex.Message, var_lingua_errore, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Backup_Restore.MostraInterfaccia()
                 End Try
             End If
         Else
@@ -444,7 +460,7 @@ Module TwoFolderSoftware
         Dim TipoBackup As Integer = 0
         Dim backupZip As ZipFile = Nothing
         Try
-            Dim fs = File.OpenRead(filename)
+            Dim fs = File.OpenRead(percorsoFile)
             backupZip = New ZipFile(fs)
             If Not [String].IsNullOrEmpty("") Then
                 'If Encrypted 

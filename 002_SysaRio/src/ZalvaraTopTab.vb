@@ -100,6 +100,8 @@ Public Class ZalvaraTopTab
         End Get
         Set(ByVal value As Boolean)
             BitmapChiusuraAttivo = value
+            ' The close box changes the room each tab needs.
+            RidimensionaTitoli()
             Me.Refresh()
         End Set
     End Property
@@ -135,7 +137,9 @@ Public Class ZalvaraTopTab
         Dim TextSize As SizeF
         'Calcola le misure massime in base al testo presente nei titoli
         For Each Pagina As TabPage In Me.TabPages
-            TextSize = Pagina.CreateGraphics.MeasureString(Pagina.Text, Font)
+            Using g As Graphics = Pagina.CreateGraphics
+                TextSize = g.MeasureString(Pagina.Text, Font)
+            End Using
             ' The Single measurements are rounded to Integer on assignment.
             If W < TextSize.Width Then W = TextSize.Width
             If H < TextSize.Height Then H = TextSize.Height
@@ -152,7 +156,8 @@ Public Class ZalvaraTopTab
     End Sub
 
     ''' <summary>
-    ''' DrawItem handler. The active colours are used only when the state equals Selected exactly.
+    ''' DrawItem handler. The active colours are used whenever the state includes Selected, also
+    ''' together with Focus.
     ''' </summary>
     Private Sub Ridisegna(ByVal sender As Object, ByVal e As System.Windows.Forms.DrawItemEventArgs)
 
@@ -163,7 +168,7 @@ Public Class ZalvaraTopTab
         Dim r As Rectangle = GetTabRect(e.Index)
         Dim TitoloTab As String = Me.TabPages.Item(e.Index).Text
 
-        If e.State = DrawItemState.Selected Then
+        If (e.State And DrawItemState.Selected) = DrawItemState.Selected Then
             e.Graphics.FillRectangle(BackgroundAttivaBrush, r)
             ' The text offset matches the padding reserved in RidimensionaTitoli.
             e.Graphics.DrawString(TitoloTab, Me.Font, TestoAttivaBrush, New PointF(r.X + PaddingTitolo, r.Y + PaddingTitolo))
@@ -173,13 +178,17 @@ Public Class ZalvaraTopTab
         End If
 
         If BitmapChiusuraAttivo Then
-            If e.State = DrawItemState.Selected Then
+            If (e.State And DrawItemState.Selected) = DrawItemState.Selected Then
                 ' The Y position is taken from BitmapChiusuraPosizione and does not use r.Y.
                 e.Graphics.DrawImage(BitmapChiusuraAttiva, New Point(r.X + r.Width - BitmapChiusuraPosizione.X, BitmapChiusuraPosizione.Y))
             Else
                 e.Graphics.DrawImage(BitmapChiusuraDefault, New Point(r.X + r.Width - BitmapChiusuraPosizione.X, BitmapChiusuraPosizione.Y))
             End If
         End If
+        TestoAttivaBrush.Dispose()
+        TestoDefaultBrush.Dispose()
+        BackgroundAttivaBrush.Dispose()
+        BackgroundDefaultBrush.Dispose()
 
     End Sub
 
@@ -232,15 +241,21 @@ Public Class ZalvaraTopTab
             g.DrawLine(ChiusuraOverPen, Dot1, Dot3)
             g.DrawLine(ChiusuraOverPen, Dot2, Dot4)
         End Using
+        Penna.Dispose()
+        TestoAttivaPen.Dispose()
+        ChiusuraDefaultPen.Dispose()
+        ChiusuraOverPen.Dispose()
 
     End Sub
 
     ''' <summary>
     ''' Only the selected tab's close box is hit-tested. The page is removed, then disposed, and the
-    ''' titles are resized because the widest title may be gone.
+    ''' titles are resized because the widest title may be gone. With no page left there is no
+    ''' close box to hit.
     ''' </summary>
     Protected Overrides Sub OnMouseClick(ByVal e As System.Windows.Forms.MouseEventArgs)
-        If BitmapChiusuraAttivo Then
+        MyBase.OnMouseClick(e)
+        If BitmapChiusuraAttivo AndAlso MyBase.SelectedIndex >= 0 Then
             'Clicks sul bottone di chiusura
             Dim r As Rectangle = GetTabRect(MyBase.SelectedIndex)
             Dim DestinationRectangle As New Rectangle(New Point(r.X + r.Width - BitmapChiusuraPosizione.X, BitmapChiusuraPosizione.Y), New Size(BitmapChiusuraLarghezza, BitmapChiusuraAltezza))
@@ -259,17 +274,20 @@ Public Class ZalvaraTopTab
     ''' image drawn by Ridisegna.
     ''' </summary>
     Protected Overrides Sub OnMouseMove(ByVal e As System.Windows.Forms.MouseEventArgs)
+        MyBase.OnMouseMove(e)
 
         If BitmapChiusuraAttivo Then
             Try
                 Dim r As Rectangle = GetTabRect(MyBase.SelectedIndex)
                 Dim DestinationRectangle As New Rectangle(New Point(r.X + r.Width - BitmapChiusuraPosizione.X, BitmapChiusuraPosizione.Y), New Size(BitmapChiusuraLarghezza, BitmapChiusuraAltezza))
 
-                If DestinationRectangle.Contains(e.Location) Then
-                    Me.CreateGraphics.DrawImage(BitmapChiusuraOver, New Point(r.X + r.Width - BitmapChiusuraPosizione.X, BitmapChiusuraPosizione.Y))
-                Else
-                    Me.CreateGraphics.DrawImage(BitmapChiusuraAttiva, New Point(r.X + r.Width - BitmapChiusuraPosizione.X, BitmapChiusuraPosizione.Y))
-                End If
+                Using g As Graphics = Me.CreateGraphics
+                    If DestinationRectangle.Contains(e.Location) Then
+                        g.DrawImage(BitmapChiusuraOver, New Point(r.X + r.Width - BitmapChiusuraPosizione.X, BitmapChiusuraPosizione.Y))
+                    Else
+                        g.DrawImage(BitmapChiusuraAttiva, New Point(r.X + r.Width - BitmapChiusuraPosizione.X, BitmapChiusuraPosizione.Y))
+                    End If
+                End Using
             Catch ex As Exception
             End Try
         End If

@@ -106,6 +106,7 @@ LinearGradientMode.Vertical)
         Using borderPen As New Pen(Color.FromArgb(180, 220, 240), 2) ' Colore del bordo, chiaro per risaltare
             g.DrawPath(borderPen, path)
         End Using
+        path.Dispose()
     End Sub
 
     Private Sub btnCheckUpdates_Click(sender As Object, e As EventArgs) Handles btnCheckUpdates.Click

@@ -171,11 +171,9 @@ Module lang_selector
             If XmlFiles.Count > 0 Then
                 ' Prova a caricare tutti i file XML trovati e cerca una corrispondenza
                 Try
-                    ' Each file is parsed before its name is compared, so a malformed XML file
-                    ' that comes earlier in the folder listing sends control to the English
-                    ' fallback even when the wanted file is valid.
+                    ' Only the file whose name matches is parsed. A code with no file runs past
+                    ' the end of the listing into the English fallback below.
                     For i As Integer = 0 To XmlFiles.Count
-                        XmlLang.Load(XmlFiles(i))
                         ' Turns the file name into the language code, for example
                         ' "C:\App\lang\kor.xml" gives "kor", which is compared with the setting.
                         Dim file_shortcode As String = My.Computer.FileSystem.GetFileInfo(XmlFiles(i).ToString).Name.Replace(".xml", "")

@@ -34,7 +34,7 @@ Module opera
         Dim varSoftware As String = ""
         varSoftware = SoftwareName
         ' This local shadows the module field, so the module's final_mail_folder is never set.
-        Dim final_mail_folder As String = Nothing
+        Dim final_mail_folder As String = mail_folder
 
         ' The suggested name is the software name followed by a date formatted with the DateFormat
         ' setting.
@@ -60,7 +60,7 @@ Module opera
         Next
 
         ' The plain folder takes precedence over the " Software" variant. If neither exists, the
-        ' caller's SoftwareFolder is kept and the mail folder stays Nothing.
+        ' caller's SoftwareFolder is kept and the mail folder stays the plain one.
         If My.Computer.FileSystem.DirectoryExists(software_folder) = True Then
             SoftwareFolder = software_folder
             final_mail_folder = mail_folder
@@ -73,12 +73,18 @@ Module opera
 
         'avvio backup'
         If Backup_Restore.radio_backup.Checked = True Then
-            Backup_Restore.SaveFileDialog1.ShowDialog()
-            Comprimi7Zip_Opera(Backup_Restore.SaveFileDialog1.FileName, SoftwareFolder, final_mail_folder)
+            If Backup_Restore.SaveFileDialog1.ShowDialog() = DialogResult.OK Then
+                Comprimi7Zip_Opera(Backup_Restore.SaveFileDialog1.FileName, SoftwareFolder, final_mail_folder)
+            Else
+                Backup_Restore.MostraInterfaccia()
+            End If
 
         Else
-            Backup_Restore.carica_backup.ShowDialog()
-            Estrai7Zip_Opera(Backup_Restore.carica_backup.FileName, SoftwareFolder, final_mail_folder)
+            If Backup_Restore.carica_backup.ShowDialog() = DialogResult.OK Then
+                Estrai7Zip_Opera(Backup_Restore.carica_backup.FileName, SoftwareFolder, final_mail_folder)
+            Else
+                Backup_Restore.MostraInterfaccia()
+            End If
 
 
         End If
@@ -141,6 +147,8 @@ Module opera
                 Compressing2.WaitForExit()
 
             End While
+            ' A 7za run that ends with an exit code other than 0 failed or left files out.
+            If Compressing.ExitCode <> 0 OrElse Compressing2.ExitCode <> 0 Then Throw New IO.IOException(var_lingua_errore3 & " " & DestinationFile)
 
             Compressing.Dispose()
             Compressing2.Dispose()
@@ -171,6 +179,7 @@ Module opera
             While Not compressing_password.HasExited
                 compressing_password.WaitForExit()
             End While
+            If compressing_password.ExitCode <> 0 Then Throw New IO.IOException(var_lingua_errore3 & " " & DestinationFile)
 
             compressing_password.Dispose()
             compressing_password.Close()
@@ -197,6 +206,7 @@ Module opera
             While Not compressing_mail_password.HasExited
                 compressing_mail_password.WaitForExit()
             End While
+            If compressing_mail_password.ExitCode <> 0 Then Throw New IO.IOException(var_lingua_errore3 & " " & DestinationFile)
 
             compressing_mail_password.Dispose()
             compressing_mail_password.Close()
@@ -207,12 +217,12 @@ Module opera
             ' The staging archives are removed only on success. If an earlier step throws, they
             ' stay in the temp folder.
             My.Computer.FileSystem.DeleteFile(DirectoryMailTemp, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
+            progressbar_textvb.text_complete()
         Catch ex As Exception
             MessageBox.Show(ex.Message)
 
         Finally
             ' This runs on success and on failure, so the interface always comes back.
-            progressbar_textvb.text_complete()
             Backup_Restore.MostraInterfaccia()
         End Try
     End Sub
@@ -252,6 +262,9 @@ Module opera
             While Not Extracting.HasExited
                 Extracting.WaitForExit()
             End While
+            ' A failed outer extraction (wrong password, damaged file) stops here, before any
+            ' leftover staged archive reaches the profile.
+            If Extracting.ExitCode <> 0 Then Throw New IO.IOException(var_lingua_errore6 & " " & DestinationFile)
 
             Extracting_Archive.StartInfo.UseShellExecute = False
             Extracting_Archive.StartInfo.FileName = My.Application.Info.DirectoryPath & "\7zip\7za.exe"
@@ -263,6 +276,7 @@ Module opera
             While Not Extracting_Archive.HasExited
                 Extracting_Archive.WaitForExit()
             End While
+            If Extracting_Archive.ExitCode <> 0 Then Throw New IO.IOException(var_lingua_errore6 & " " & DestinationFile)
 
             Extracting_Mail.StartInfo.UseShellExecute = False
             Extracting_Mail.StartInfo.FileName = My.Application.Info.DirectoryPath & "\7zip\7za.exe"
@@ -272,14 +286,17 @@ Module opera
             While Not Extracting_Mail.HasExited
                 Extracting_Mail.WaitForExit()
             End While
+            If Extracting_Mail.ExitCode <> 0 Then Throw New IO.IOException(var_lingua_errore6 & " " & DestinationFile)
+            progressbar_textvb.text_complete()
 
         Catch ex As Exception
             MessageBox.Show(ex.Message)
 
         Finally
-            progressbar_textvb.text_complete()
             Backup_Restore.MostraInterfaccia()
             Extracting.Close()
+            Extracting_Archive.Close()
+            Extracting_Mail.Close()
 
         End Try
 

@@ -12,8 +12,8 @@ Partial Module ottimizzazione
             Try
                 ' Checkboxes are read by position, not by label. Indices 0, 1 and 2 must be Cache,
                 ' Application Cache and Media Cache, in the order the scan adds them. If the list
-                ' has fewer than three items, GetItemChecked throws, and the Catch below swallows
-                ' it.
+                ' has fewer than three items, GetItemChecked throws, and the Catch below shows
+                ' the error.
                 If Ottimizza.listSoftwareOptimization.GetItemChecked(0) Then
                     Dim sf As String
                     ' Files are removed from the whole tree first. Then each top-level subfolder
@@ -57,7 +57,7 @@ Partial Module ottimizzazione
                     Next
                 End If
             Catch ex As Exception
-
+                MessageBox.Show(ex.Message, var_lingua_errore, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
 
             ' The rescan rebuilds both lists with the sizes after deletion, and every item comes
@@ -127,7 +127,7 @@ Partial Module ottimizzazione
                     Next
                 End If
             Catch ex As Exception
-
+                MessageBox.Show(ex.Message, var_lingua_errore, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
 
             ' The rescan shows the sizes after deletion and adds every item checked again.
@@ -250,7 +250,7 @@ Partial Module ottimizzazione
                     End If
                 End If
             Catch ex As Exception
-
+                MessageBox.Show(ex.Message, var_lingua_errore, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
 
             ' The rescan runs even if the Try ended early, so the sizes shown reflect whatever was
@@ -389,7 +389,7 @@ Partial Module ottimizzazione
                 End If
 
             Catch ex As Exception
-
+                MessageBox.Show(ex.Message, var_lingua_errore, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
 
             ' The rescan runs even if the Try ended early, so the sizes shown reflect whatever was

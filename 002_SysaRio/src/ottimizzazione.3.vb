@@ -40,7 +40,7 @@ Partial Module ottimizzazione
                     For Each file As String In My.Computer.FileSystem.GetFiles(g.CacheFolder, FileIO.SearchOption.SearchAllSubDirectories, "*.*")
                         ' DeletePermanently skips the Recycle Bin. With OnlyErrorDialogs a failed
                         ' delete shows a dialog, and cancelling it raises an exception that the
-                        ' catch below swallows.
+                        ' catch below shows.
                         My.Computer.FileSystem.DeleteFile(file, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
                     Next
 
@@ -73,7 +73,7 @@ Partial Module ottimizzazione
                 End If
 
             Catch ex As Exception
-
+                MessageBox.Show(ex.Message, var_lingua_errore, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
 
             ' Rescanning adds the items again with fresh sizes, all checked, so the list shows
@@ -143,7 +143,7 @@ Partial Module ottimizzazione
                 End If
 
             Catch ex As Exception
-
+                MessageBox.Show(ex.Message, var_lingua_errore, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
 
             ScansionaMicrosoftEdge()
@@ -212,7 +212,7 @@ Partial Module ottimizzazione
                 End If
 
             Catch ex As Exception
-
+                MessageBox.Show(ex.Message, var_lingua_errore, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
 
             ScansionaSupermium()
@@ -276,8 +276,8 @@ Partial Module ottimizzazione
             Next
 
             ' One Try covers every category, so a failure in one, such as a missing folder or a
-            ' file in use, silently skips all the categories after it; the rescan below still
-            ' runs.
+            ' file in use, skips all the categories after it with its error shown; the rescan
+            ' below still runs.
             Try
                 'crash reports
                 If crashreports = True AndAlso g.CrashReportsSize <> "0 Bytes" Then
@@ -329,7 +329,7 @@ Partial Module ottimizzazione
                 End If
 
             Catch ex As Exception
-
+                MessageBox.Show(ex.Message, var_lingua_errore, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
 
             ScansionaMullvadBrowser()

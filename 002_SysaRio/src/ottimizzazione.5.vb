@@ -65,7 +65,7 @@ Partial Module ottimizzazione
                     Next
                 End If
             Catch ex As Exception
-
+                MessageBox.Show(ex.Message, var_lingua_errore, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
             ' The rescan rebuilds both lists. Every cache item comes back checked, so earlier
             ' unchecked choices are lost.
@@ -140,7 +140,7 @@ Partial Module ottimizzazione
                     Next
                 End If
             Catch ex As Exception
-
+                MessageBox.Show(ex.Message, var_lingua_errore, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
             ' The refreshed sizes replace the list, and all items are checked again.
             ScansionaNortonPrivateBrowser()
@@ -205,7 +205,7 @@ Partial Module ottimizzazione
                     Next
                 End If
             Catch ex As Exception
-
+                MessageBox.Show(ex.Message, var_lingua_errore, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
             ScansionaCatsxp()
         End If
@@ -270,7 +270,7 @@ Partial Module ottimizzazione
                     Next
                 End If
             Catch ex As Exception
-
+                MessageBox.Show(ex.Message, var_lingua_errore, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
             ScansionaAvastSecureBrowser()
         End If

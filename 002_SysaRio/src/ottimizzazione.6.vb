@@ -17,7 +17,7 @@ Partial Module ottimizzazione
         If Ottimizza.listSoftwareOptimization.Items.Count = 0 Then
             Exit Sub
         End If
-        ' Any exception silently ends all remaining deletions. The rescan below still runs because
+        ' Any exception ends all remaining deletions, with its error shown. The rescan below still runs because
         ' it sits outside the Try.
         Try
             ' Positions 0, 1 and 2 are taken as Cache, Application Cache and Media Cache. If the
@@ -70,7 +70,7 @@ Partial Module ottimizzazione
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, var_lingua_errore, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         ' Runs even after a failure, so the list never keeps showing sizes from before the
         ' deletion.
@@ -147,7 +147,7 @@ Partial Module ottimizzazione
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, var_lingua_errore, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         ScansionaAviraSecureBrowser()
     End Sub
@@ -221,7 +221,7 @@ Partial Module ottimizzazione
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, var_lingua_errore, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         ScansionaSRWareIron()
     End Sub
@@ -281,7 +281,7 @@ Partial Module ottimizzazione
                 cancella_minidumps = True
             End If
         Next
-        ' A failure in one category silently skips every category after it in this fixed order.
+        ' A failure in one category skips every category after it in this fixed order, with its error shown.
         ' The order is crash reports, backups, mini dumps, cache, thumbnails.
         Try
 
@@ -350,7 +350,7 @@ Partial Module ottimizzazione
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, var_lingua_errore, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
         ' Rescans to refresh the sizes, and runs even when the Try stopped early.
         ScansionaZenBrowser()

@@ -123,6 +123,7 @@ Partial Module ottimizzazione
                 End If
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, var_lingua_errore, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
         ' The rescan rebuilds the lists so the shown sizes reflect what was deleted.
@@ -272,7 +273,7 @@ Partial Module ottimizzazione
             End If
 
             ' Index 2 is "Media Cache". GetItemChecked needs at least three items, so changing the
-            ' scan to add fewer throws. The Catch below would swallow it.
+            ' scan to add fewer throws. The Catch below would show it.
             If Ottimizza.listSoftwareOptimization.GetItemChecked(2) = True Then
                 Dim OttimizzaChromeMediaCacheFiles As IEnumerable(Of String)
                 OttimizzaChromeMediaCacheFiles = My.Computer.FileSystem.GetFiles(ChromeP.MediaCacheFolder, FileIO.SearchOption.SearchAllSubDirectories, "*.*")
@@ -287,6 +288,7 @@ Partial Module ottimizzazione
                 Next
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, var_lingua_errore, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
         ScansionaGoogleChrome()
@@ -361,6 +363,7 @@ Partial Module ottimizzazione
                 Next
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, var_lingua_errore, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
         ScansionaGoogleChromeCanary()

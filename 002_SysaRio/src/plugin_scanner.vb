@@ -250,7 +250,7 @@ Module plugin_scanner
             If My.Computer.FileSystem.DirectoryExists(profilefirefox & "\extensions") Then
                 'plugins ends with .xpi
                 Dim pluginsx As ReadOnlyCollection(Of String) = My.Computer.FileSystem.GetFiles(profilefirefox & "\extensions", FileIO.SearchOption.SearchTopLevelOnly)
-                For indexfirefox As Integer = 0 To pluginsx.Count
+                For indexfirefox As Integer = 0 To pluginsx.Count - 1
                     Dim varcontenitore_pluginscanner(5) As String
                     Dim lstrow As ListViewItem = Nothing
                     Try
@@ -335,7 +335,7 @@ Module plugin_scanner
                 Next
 
                 Dim plugins As ReadOnlyCollection(Of String) = My.Computer.FileSystem.GetDirectories(profilefirefox & "\extensions", FileIO.SearchOption.SearchTopLevelOnly)
-                For index2 As Integer = 0 To plugins.Count
+                For index2 As Integer = 0 To plugins.Count - 1
                     Dim varcontenitore_pluginscanner(5) As String
                     Dim lstrow As ListViewItem = Nothing
                     Try
@@ -390,62 +390,62 @@ Module plugin_scanner
                         lstrow.Tag = My.Computer.FileSystem.GetFileInfo(plugins(index2)).ToString
                         PluginScanner.lstPlugins.Items.Add(lstrow)
 
-                        'decrypt plugins
-                        For index4 As Integer = 0 To PluginScanner.lstPlugins.Items.Count - 1
-                            ' This walks every row in the list, including the rows added from .xpi
-                            ' files above, and it runs again after each directory row is added.
-                            ' Entries that end in .xpi match the file-name column of .xpi rows. A
-                            ' match overwrites the name, the description and the rating.
-                            If PluginScanner.lstPlugins.Items(index4).Text = "Cannot Retrieve" Or PluginScanner.lstPlugins.Items(index4).Text = "__MSG_appName__" Or PluginScanner.lstPlugins.Items(index4).Text = "__MSG_app_name__" Then
-                                Select Case PluginScanner.lstPlugins.Items(index4).SubItems(1).Text
-                                    Case "Tab-Session-Manager@tabsessiondev.xpi"
-                                        PluginScanner.lstPlugins.Items(index4).Text = "Tab Session Manager"
-                                        PluginScanner.lstPlugins.Items(index4).SubItems(2).Text = "Save and restore the state of windows and tabs. It also supports automatic saving."
-                                        PluginScanner.lstPlugins.Items(index4).SubItems(3).Text = varLingua_pluginscanner_safe
-                                    Case "{b9db16a4-6edc-47ec-a1f4-b86292ed211d}.xpi"
-                                        PluginScanner.lstPlugins.Items(index4).Text = "Video DownloadHelper"
-                                        PluginScanner.lstPlugins.Items(index4).SubItems(2).Text = "Download Videos from the Web."
-                                        PluginScanner.lstPlugins.Items(index4).SubItems(3).Text = varLingua_pluginscanner_safe
-                                    Case "{e4a8a97b-f2ed-450b-b12d-ee082ba24781}.xpi"
-                                        PluginScanner.lstPlugins.Items(index4).Text = "Greasemonkey"
-                                        PluginScanner.lstPlugins.Items(index4).SubItems(2).Text = "A User Script manager for Firefox."
-                                        PluginScanner.lstPlugins.Items(index4).SubItems(3).Text = varLingua_pluginscanner_safe
-                                    Case "{7b1bf0b6-a1b9-42b0-b75d-252036438bdc}.xpi"
-                                        PluginScanner.lstPlugins.Items(index4).Text = "YouTube High Definition"
-                                        PluginScanner.lstPlugins.Items(index4).SubItems(2).Text = "YouTube High Definition is powerful tool that will let you play all YouTube videos in HD and change video player size automatically."
-                                        PluginScanner.lstPlugins.Items(index4).SubItems(3).Text = varLingua_pluginscanner_safe
-                                    Case "YoutubeDownloader@videodev.example.xpi"
-                                        PluginScanner.lstPlugins.Items(index4).Text = "1-Click YouTube Video Downloader"
-                                        PluginScanner.lstPlugins.Items(index4).SubItems(2).Text = "Download YouTube Videos in MP4, FLV, WEBM, 3GP and more (High Defintion and iPod compatible High-Quality) in a single click."
-                                        PluginScanner.lstPlugins.Items(index4).SubItems(3).Text = varLingua_pluginscanner_safe
-                                    Case "s3google@translator.xpi"
-                                        PluginScanner.lstPlugins.Items(index4).Text = "S3.Translator"
-                                        PluginScanner.lstPlugins.Items(index4).SubItems(2).Text = "Translation of selected text, introduced by a phrase or a fully web-site from any language to any language"
-                                        PluginScanner.lstPlugins.Items(index4).SubItems(3).Text = varLingua_pluginscanner_safe
-                                    Case "bestproxyswitcher@bestproxyswitcher.com.xpi"
-                                        PluginScanner.lstPlugins.Items(index4).Text = "Best Proxy Switcher"
-                                        PluginScanner.lstPlugins.Items(index4).SubItems(2).Text = "Use best proxy switcher with your proxy servers or let it download most recently checked list from our web site FREE for LIFETIME!"
-                                        PluginScanner.lstPlugins.Items(index4).SubItems(3).Text = varLingua_pluginscanner_safe
-                                    Case "@contain-facebook.xpi"
-                                        PluginScanner.lstPlugins.Items(index4).Text = "Facebook Container"
-                                        PluginScanner.lstPlugins.Items(index4).SubItems(2).Text = "Facebook Container isolates your Facebook activity from the rest of your web activity in order to prevent Facebook from tracking you outside of the Facebook website via third party cookies."
-                                        PluginScanner.lstPlugins.Items(index4).SubItems(3).Text = varLingua_pluginscanner_safe
-                                    Case "firefox@tampermonkey.net.xpi"
-                                        PluginScanner.lstPlugins.Items(index4).Text = "Tampermonkey"
-                                        PluginScanner.lstPlugins.Items(index4).SubItems(2).Text = "The world's most popular userscript manager, with over 10 million users"
-                                        PluginScanner.lstPlugins.Items(index4).SubItems(3).Text = varLingua_pluginscanner_safe
-                                    Case "passgenerator@zalvara"
-                                        PluginScanner.lstPlugins.Items(index4).Text = "Zalvara Pass Generator"
-                                        PluginScanner.lstPlugins.Items(index4).SubItems(2).Text = "Zalvara Pass Generator can generate a secure password using a pattern defined by the user."
-                                        PluginScanner.lstPlugins.Items(index4).SubItems(3).Text = varLingua_pluginscanner_safe
-                                End Select
-                            End If
-                        Next
-
 
                     Catch ex As Exception
 
                     End Try
+                Next
+
+                'decrypt plugins
+                For index4 As Integer = 0 To PluginScanner.lstPlugins.Items.Count - 1
+                    ' This walks every row in the list, including the rows added from .xpi
+                    ' files and folders above, once per profile after both loops.
+                    ' Entries that end in .xpi match the file-name column of .xpi rows. A
+                    ' match overwrites the name, the description and the rating.
+                    If PluginScanner.lstPlugins.Items(index4).Text = "Cannot Retrieve" Or PluginScanner.lstPlugins.Items(index4).Text = "__MSG_appName__" Or PluginScanner.lstPlugins.Items(index4).Text = "__MSG_app_name__" Then
+                        Select Case PluginScanner.lstPlugins.Items(index4).SubItems(1).Text
+                            Case "Tab-Session-Manager@tabsessiondev.xpi"
+                                PluginScanner.lstPlugins.Items(index4).Text = "Tab Session Manager"
+                                PluginScanner.lstPlugins.Items(index4).SubItems(2).Text = "Save and restore the state of windows and tabs. It also supports automatic saving."
+                                PluginScanner.lstPlugins.Items(index4).SubItems(3).Text = varLingua_pluginscanner_safe
+                            Case "{b9db16a4-6edc-47ec-a1f4-b86292ed211d}.xpi"
+                                PluginScanner.lstPlugins.Items(index4).Text = "Video DownloadHelper"
+                                PluginScanner.lstPlugins.Items(index4).SubItems(2).Text = "Download Videos from the Web."
+                                PluginScanner.lstPlugins.Items(index4).SubItems(3).Text = varLingua_pluginscanner_safe
+                            Case "{e4a8a97b-f2ed-450b-b12d-ee082ba24781}.xpi"
+                                PluginScanner.lstPlugins.Items(index4).Text = "Greasemonkey"
+                                PluginScanner.lstPlugins.Items(index4).SubItems(2).Text = "A User Script manager for Firefox."
+                                PluginScanner.lstPlugins.Items(index4).SubItems(3).Text = varLingua_pluginscanner_safe
+                            Case "{7b1bf0b6-a1b9-42b0-b75d-252036438bdc}.xpi"
+                                PluginScanner.lstPlugins.Items(index4).Text = "YouTube High Definition"
+                                PluginScanner.lstPlugins.Items(index4).SubItems(2).Text = "YouTube High Definition is powerful tool that will let you play all YouTube videos in HD and change video player size automatically."
+                                PluginScanner.lstPlugins.Items(index4).SubItems(3).Text = varLingua_pluginscanner_safe
+                            Case "YoutubeDownloader@videodev.example.xpi"
+                                PluginScanner.lstPlugins.Items(index4).Text = "1-Click YouTube Video Downloader"
+                                PluginScanner.lstPlugins.Items(index4).SubItems(2).Text = "Download YouTube Videos in MP4, FLV, WEBM, 3GP and more (High Defintion and iPod compatible High-Quality) in a single click."
+                                PluginScanner.lstPlugins.Items(index4).SubItems(3).Text = varLingua_pluginscanner_safe
+                            Case "s3google@translator.xpi"
+                                PluginScanner.lstPlugins.Items(index4).Text = "S3.Translator"
+                                PluginScanner.lstPlugins.Items(index4).SubItems(2).Text = "Translation of selected text, introduced by a phrase or a fully web-site from any language to any language"
+                                PluginScanner.lstPlugins.Items(index4).SubItems(3).Text = varLingua_pluginscanner_safe
+                            Case "bestproxyswitcher@bestproxyswitcher.com.xpi"
+                                PluginScanner.lstPlugins.Items(index4).Text = "Best Proxy Switcher"
+                                PluginScanner.lstPlugins.Items(index4).SubItems(2).Text = "Use best proxy switcher with your proxy servers or let it download most recently checked list from our web site FREE for LIFETIME!"
+                                PluginScanner.lstPlugins.Items(index4).SubItems(3).Text = varLingua_pluginscanner_safe
+                            Case "@contain-facebook.xpi"
+                                PluginScanner.lstPlugins.Items(index4).Text = "Facebook Container"
+                                PluginScanner.lstPlugins.Items(index4).SubItems(2).Text = "Facebook Container isolates your Facebook activity from the rest of your web activity in order to prevent Facebook from tracking you outside of the Facebook website via third party cookies."
+                                PluginScanner.lstPlugins.Items(index4).SubItems(3).Text = varLingua_pluginscanner_safe
+                            Case "firefox@tampermonkey.net.xpi"
+                                PluginScanner.lstPlugins.Items(index4).Text = "Tampermonkey"
+                                PluginScanner.lstPlugins.Items(index4).SubItems(2).Text = "The world's most popular userscript manager, with over 10 million users"
+                                PluginScanner.lstPlugins.Items(index4).SubItems(3).Text = varLingua_pluginscanner_safe
+                            Case "passgenerator@zalvara"
+                                PluginScanner.lstPlugins.Items(index4).Text = "Zalvara Pass Generator"
+                                PluginScanner.lstPlugins.Items(index4).SubItems(2).Text = "Zalvara Pass Generator can generate a secure password using a pattern defined by the user."
+                                PluginScanner.lstPlugins.Items(index4).SubItems(3).Text = varLingua_pluginscanner_safe
+                        End Select
+                    End If
                 Next
             End If
         Next
@@ -532,6 +532,9 @@ Module plugin_scanner
             If My.Computer.FileSystem.FileExists(folderextract & "manifest.json") Then
                 My.Computer.FileSystem.DeleteFile(folderextract & "manifest.json", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
             End If
+            If My.Computer.FileSystem.DirectoryExists(folderextract & "_locales") Then
+                My.Computer.FileSystem.DeleteDirectory(folderextract & "_locales", FileIO.DeleteDirectoryOption.DeleteAllContents)
+            End If
             'crea la cartella
             If My.Computer.FileSystem.DirectoryExists(folderextract) = False Then
                 My.Computer.FileSystem.CreateDirectory(folderextract)
@@ -539,7 +542,8 @@ Module plugin_scanner
             'estrai file
             ExtractFileFromZip(filename, folderextract, "install.rdf")
             ExtractFileFromZip(filename, folderextract, "manifest.json")
-            ExtractFileFromZip(filename, folderextract, "messages.json")
+            ExtractFileFromZip(filename, folderextract, "_locales/en/messages.json")
+            ExtractFileFromZip(filename, folderextract, "_locales/en_US/messages.json")
             'carica il file install.rdf
 
             If My.Computer.FileSystem.FileExists(folderextract & "\install.rdf") Then
@@ -565,6 +569,7 @@ Module plugin_scanner
 
     Public Sub EstraiRapido7Zip(FileCompresso As String, CartellaDestinazione As String, FileDaEstrarre As String)
         Dim myprocessstart As New Process
+        Dim Avviato As Boolean = False
         Try
             myprocessstart.StartInfo.UseShellExecute = False
             myprocessstart.StartInfo.FileName = My.Application.Info.DirectoryPath & "\7zip\7za.exe"
@@ -575,7 +580,7 @@ Module plugin_scanner
             myprocessstart.StartInfo.CreateNoWindow = True
             myprocessstart.StartInfo.RedirectStandardOutput = True
             myprocessstart.StartInfo.RedirectStandardError = True
-            myprocessstart.Start()
+            Avviato = myprocessstart.Start()
             ' The asynchronous reads keep the redirected pipes drained, so the child process
             ' cannot stall on full output. The lines themselves are not kept.
             myprocessstart.BeginOutputReadLine()
@@ -584,9 +589,11 @@ Module plugin_scanner
             MessageBox.Show(ex.Message)
         Finally
             ' This waits here until 7za exits, pumping UI messages so the window stays responsive.
-            Do Until myprocessstart.HasExited
-                Application.DoEvents()
-            Loop
+            If Avviato Then
+                Do Until myprocessstart.HasExited
+                    Application.DoEvents()
+                Loop
+            End If
             myprocessstart.Dispose()
             myprocessstart.Close()
         End Try
@@ -598,9 +605,10 @@ Module plugin_scanner
                 If entry.FullName.Equals(fileNameToExtract, StringComparison.OrdinalIgnoreCase) Then
                     ' The path is built by plain concatenation, so tempFolder must end with a
                     ' separator. Only an entry whose full archive path equals the name matches,
-                    ' ignoring case, so only a file at the archive root is found. An existing file
+                    ' ignoring case, and its folders are made under tempFolder. An existing file
                     ' is overwritten and only the first match is extracted.
                     Dim destinationPath As String = tempFolder & entry.FullName
+                    IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(destinationPath))
                     entry.ExtractToFile(destinationPath, True) 'REPLACE IF EXISTS
                     Exit For
                 End If

@@ -76,7 +76,9 @@ Module thunderbird
     Public Sub Comprimi7Zip_Thunderbird(ByVal DestinationFile As String, ByVal SourceFolder As String, ByVal SoftwareFolder2 As String)
         LogOperazione = ""
         Dim mProcess As New Process
+        Dim Avviato As Boolean = False
         AddHandler mProcess.OutputDataReceived, AddressOf SortOutputHandler
+        AddHandler mProcess.ErrorDataReceived, AddressOf SortOutputHandler
 
         Try
             Dim varLevel As String
@@ -106,7 +108,7 @@ Module thunderbird
             mProcess.StartInfo.RedirectStandardError = True
             mProcess.StartInfo.CreateNoWindow = True
             LogOperazione = OttieniInfoSistema()
-            mProcess.Start()
+            Avviato = mProcess.Start()
             mProcess.BeginOutputReadLine()
             mProcess.BeginErrorReadLine()
         Catch ex As Exception
@@ -114,12 +116,19 @@ Module thunderbird
         Finally
             ' Waits while pumping messages so the form keeps repainting. The log window is filled
             ' only after the archiver has ended and, through WaitForExit, its last lines were read.
-            Do Until mProcess.HasExited
-                Application.DoEvents()
-            Loop
-            mProcess.WaitForExit()
+            ' Completion is told only when the archiver ran and ended with exit code 0.
+            If Avviato Then
+                Do Until mProcess.HasExited
+                    Application.DoEvents()
+                Loop
+                mProcess.WaitForExit()
+                If mProcess.ExitCode = 0 Then
+                    text_complete()
+                Else
+                    MessageBox.Show(var_lingua_errore3 & " " & DestinationFile, var_lingua_errore, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                End If
+            End If
             mProcess.Dispose()
-            text_complete()
             Backup_Restore.MostraInterfaccia()
             mProcess.Close()
         End Try
@@ -134,7 +143,9 @@ Module thunderbird
 
             LogOperazione = ""
             Dim mprocess As New Process
+            Dim Avviato As Boolean = False
             AddHandler mprocess.OutputDataReceived, AddressOf SortOutputHandler
+            AddHandler mprocess.ErrorDataReceived, AddressOf SortOutputHandler
 
 
             Try
@@ -154,19 +165,25 @@ Module thunderbird
                 mprocess.StartInfo.RedirectStandardOutput = True
                 mprocess.StartInfo.RedirectStandardError = True
                 LogOperazione = OttieniInfoSistema()
-                mprocess.Start()
+                Avviato = mprocess.Start()
                 mprocess.BeginOutputReadLine()
                 mprocess.BeginErrorReadLine()
 
             Catch ex As Exception
                 MessageBox.Show(ex.Message)
             Finally
-                Do Until mprocess.HasExited
-                    Application.DoEvents()
-                Loop
-                mprocess.WaitForExit()
+                If Avviato Then
+                    Do Until mprocess.HasExited
+                        Application.DoEvents()
+                    Loop
+                    mprocess.WaitForExit()
+                    If mprocess.ExitCode = 0 Then
+                        text_complete()
+                    Else
+                        MessageBox.Show(var_lingua_errore6 & " " & BackupFile, var_lingua_errore, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    End If
+                End If
                 mprocess.Dispose()
-                text_complete()
                 Backup_Restore.MostraInterfaccia()
                 mprocess.Close()
             End Try
@@ -193,8 +210,12 @@ Module thunderbird
         LogOperazione = ""
         Dim mprocess1 As New Process
         Dim mprocess2 As New Process
+        Dim Avviato1 As Boolean = False
+        Dim Avviato2 As Boolean = False
         AddHandler mprocess1.OutputDataReceived, AddressOf SortOutputHandler
         AddHandler mprocess2.OutputDataReceived, AddressOf SortOutputHandler
+        AddHandler mprocess1.ErrorDataReceived, AddressOf SortOutputHandler
+        AddHandler mprocess2.ErrorDataReceived, AddressOf SortOutputHandler
         Dim BackupFile2 As String = BackupFile.ToLower.Replace("_part1.backup", "_part2.backup")
 
 
@@ -224,10 +245,10 @@ Module thunderbird
             LogOperazione = OttieniInfoSistema()
             ' Both archivers run at the same time into separate folders. Finally waits for both
             ' before the interface is restored.
-            mprocess1.Start()
+            Avviato1 = mprocess1.Start()
             mprocess1.BeginOutputReadLine()
             mprocess1.BeginErrorReadLine()
-            mprocess2.Start()
+            Avviato2 = mprocess2.Start()
             mprocess2.BeginOutputReadLine()
             mprocess2.BeginErrorReadLine()
 
@@ -235,17 +256,25 @@ Module thunderbird
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         Finally
-            Do Until mprocess1.HasExited
-                Application.DoEvents()
-            Loop
-            Do Until mprocess2.HasExited
-                Application.DoEvents()
-            Loop
-            mprocess1.WaitForExit()
-            mprocess2.WaitForExit()
+            If Avviato1 Then
+                Do Until mprocess1.HasExited
+                    Application.DoEvents()
+                Loop
+                mprocess1.WaitForExit()
+            End If
+            If Avviato2 Then
+                Do Until mprocess2.HasExited
+                    Application.DoEvents()
+                Loop
+                mprocess2.WaitForExit()
+                If mprocess1.ExitCode = 0 AndAlso mprocess2.ExitCode = 0 Then
+                    text_complete()
+                Else
+                    MessageBox.Show(var_lingua_errore6 & " " & BackupFile, var_lingua_errore, MessageBoxButtons.OK, MessageBoxIcon.Error)
+                End If
+            End If
             mprocess1.Dispose()
             mprocess2.Dispose()
-            text_complete()
             Backup_Restore.MostraInterfaccia()
             mprocess1.Close()
             mprocess2.Close()
@@ -270,7 +299,7 @@ Module thunderbird
     End Function
 
     ''' <summary>
-    ''' Adds each line the archiver writes to the streams wired to it to LogOperazione. It runs on
+    ''' Adds each line the archiver writes to its output and error streams to LogOperazione. It runs on
     ''' a reader thread, one per archiver (a two-part restore runs two at once, hence the lock);
     ''' Data is Nothing once the stream has ended.
     ''' </summary>

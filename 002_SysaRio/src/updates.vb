@@ -116,6 +116,7 @@ Module updates
         End Try
 
         If pingSuccess = False Then
+            var_connessione_disponibile = False
             Dim myNotification As New ToastNotification(var_lingua_notice1, var_lingua_errore, My.Resources.logo150_2024)
             myNotification.Show()
             Exit Sub
@@ -132,7 +133,13 @@ Module updates
     End Sub
 
     Private Sub client_DownloadCompleted(sender As Object, e As System.ComponentModel.AsyncCompletedEventArgs)
-        Process.Start(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) + "\Zalvara\Backup & Restore\backup-restore.exe")
+        ' Only a download that ended without error or cancel is started.
+        If e.Error Is Nothing AndAlso Not e.Cancelled Then
+            Process.Start(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) + "\Zalvara\Backup & Restore\backup-restore.exe")
+        Else
+            Dim myNotification As New ToastNotification(var_lingua_notice1, var_lingua_errore, My.Resources.logo150_2024)
+            myNotification.Show()
+        End If
     End Sub
 
     Public Sub DownloadElencoLingue()
@@ -174,10 +181,10 @@ Module updates
                     Dim installedlanguageversion As String = docx.GetElementsByTagName("version").Item(0).InnerText
 
                     Dim sito_1 As Decimal
-                    sito_1 = translationsArray.Element(x.Name.ToString).Element("version").Value.ToString
+                    sito_1 = Decimal.Parse(translationsArray.Element(x.Name.ToString).Element("version").Value.ToString, Globalization.CultureInfo.InvariantCulture)
 
                     Dim locale_1 As Decimal
-                    locale_1 = installedlanguageversion
+                    locale_1 = Decimal.Parse(installedlanguageversion, Globalization.CultureInfo.InvariantCulture)
 
                     If sito_1 > locale_1 Then
                         languageitem.ImageIndex = 1
@@ -202,21 +209,21 @@ Module updates
 
         ControlloConnessioneRete()
 
-        If My.Computer.FileSystem.FileExists(My.Application.Info.DirectoryPath & "\lang\" & SelectedLanguageFile) Then
-            My.Computer.FileSystem.DeleteFile(My.Application.Info.DirectoryPath & "\lang\" & SelectedLanguageFile)
-        End If
-
         Try
-            My.Computer.Network.DownloadFile("https://www.vendor.example/localizations/hbr/" & SelectedLanguageFile, My.Application.Info.DirectoryPath + "\lang\" + SelectedLanguageFile)
+            ' Fetched into the Temp folder first, so a failed download leaves the installed file in place.
+            My.Computer.Network.DownloadFile("https://www.vendor.example/localizations/hbr/" & SelectedLanguageFile, ZalvaraAppDataFolder & "Temp\" & SelectedLanguageFile, "", "", False, 100000, True)
+            If My.Computer.FileSystem.FileExists(My.Application.Info.DirectoryPath & "\lang\" & SelectedLanguageFile) Then
+                My.Computer.FileSystem.DeleteFile(My.Application.Info.DirectoryPath & "\lang\" & SelectedLanguageFile)
+            End If
+            My.Computer.FileSystem.CopyFile(ZalvaraAppDataFolder & "Temp\" & SelectedLanguageFile, My.Application.Info.DirectoryPath + "\lang\" + SelectedLanguageFile)
+            If My.Computer.FileSystem.FileExists(My.Application.Info.DirectoryPath & "\lang\" & SelectedLanguageFile) Then
+                Dim myNotification As New ToastNotification(SelectedLanguageName, var_language_download_completed, My.Resources.logo150_2024)
+                myNotification.Show()
+            End If
         Catch ex As Exception
             Dim myNotification As New ToastNotification(var_lingua_notice1, var_lingua_errore, My.Resources.logo150_2024)
             myNotification.Show()
         End Try
-
-        If My.Computer.FileSystem.FileExists(My.Application.Info.DirectoryPath & "\lang\" & SelectedLanguageFile) Then
-            Dim myNotification As New ToastNotification(SelectedLanguageName, var_language_download_completed, My.Resources.logo150_2024)
-            myNotification.Show()
-        End If
 
     End Sub
 
@@ -250,9 +257,9 @@ Module updates
                     translationVersion = translationsArray.Element(x.Name.ToString).Element("version").Value.ToString
                     translationName = translationsArray.Element(x.Name.ToString).Element("lang_name").Value.ToString
                     Dim sito_1 As Decimal = New Decimal
-                    sito_1 = translationVersion
+                    sito_1 = Decimal.Parse(translationVersion, Globalization.CultureInfo.InvariantCulture)
                     Dim locale_1 As Decimal = New Decimal
-                    locale_1 = installedlanguageversion
+                    locale_1 = Decimal.Parse(installedlanguageversion, Globalization.CultureInfo.InvariantCulture)
 
                     If sito_1 > locale_1 Then
                         If MessageBox.Show(var_newlanguageupdate_message, var_newlanguageupdate_title, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
