@@ -210,12 +210,12 @@ Module updates
         ControlloConnessioneRete()
 
         Try
-            ' Fetched into the Temp folder first, so a failed download leaves the installed file in place.
-            My.Computer.Network.DownloadFile("https://www.vendor.example/localizations/hbr/" & SelectedLanguageFile, ZalvaraAppDataFolder & "Temp\" & SelectedLanguageFile, "", "", False, 100000, True)
+            ' Fetched into the system's temporary folder first, so a failed download leaves the installed file in place.
+            My.Computer.Network.DownloadFile("https://www.vendor.example/localizations/hbr/" & SelectedLanguageFile, IO.Path.Combine(IO.Path.GetTempPath(), SelectedLanguageFile), "", "", False, 100000, True)
             If My.Computer.FileSystem.FileExists(My.Application.Info.DirectoryPath & "\lang\" & SelectedLanguageFile) Then
                 My.Computer.FileSystem.DeleteFile(My.Application.Info.DirectoryPath & "\lang\" & SelectedLanguageFile)
             End If
-            My.Computer.FileSystem.CopyFile(ZalvaraAppDataFolder & "Temp\" & SelectedLanguageFile, My.Application.Info.DirectoryPath + "\lang\" + SelectedLanguageFile)
+            My.Computer.FileSystem.CopyFile(IO.Path.Combine(IO.Path.GetTempPath(), SelectedLanguageFile), My.Application.Info.DirectoryPath + "\lang\" + SelectedLanguageFile)
             If My.Computer.FileSystem.FileExists(My.Application.Info.DirectoryPath & "\lang\" & SelectedLanguageFile) Then
                 Dim myNotification As New ToastNotification(SelectedLanguageName, var_language_download_completed, My.Resources.logo150_2024)
                 myNotification.Show()

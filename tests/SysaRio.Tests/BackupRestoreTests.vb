@@ -172,6 +172,38 @@ Public Class BackupRestoreTests
         Assert.Contains("- profilo/prefs.js", MyProject.Forms.Log.text_log.Text)
         MySettings.Default.log_screen = False
     End Sub
+
+    ''' <summary>
+    ''' An archiver that ends with an error, or cannot start at all, is told to the user instead of
+    ''' the completion popup, and the interface comes back.
+    ''' </summary>
+    <Fact>
+    Public Sub ThunderbirdArchiverFailureIsToldAndTheInterfaceComesBack()
+        CreaFile(".config/Thunderbird/fallito/prefs.js", "prefs")
+        Dim Archivio As String = Path.Combine(Casa, "Thunderbird protetto.backup")
+        Principale.Show()
+        Principale.SwitchPasswordProtected.Checked = True
+        Principale.txt_ArchivePassword.Text = "abc"
+        Avvia("Mozilla Thunderbird", True, Salva(Archivio))
+        Principale.SwitchPasswordProtected.Checked = True
+        Principale.txt_ArchivePassword.Text = "zzz"
+        Messaggi.Clear()
+        Avvia("Mozilla Thunderbird", False, Apri(Archivio))
+        Assert.Equal({lang_selector.var_lingua_errore6 & " " & Archivio}, Messaggi)
+
+        Dim Archiviatore As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "7zip", "7za.exe")
+        File.Move(Archiviatore, Archiviatore & ".via")
+        Try
+            Messaggi.Clear()
+            Avvia("Mozilla Thunderbird", True, Salva(Path.Combine(Casa, "Thunderbird senza 7za.backup")))
+            Dim Parte1 As String = CreaFile("tb_part1.backup")
+            CreaFile("tb_part2.backup")
+            Avvia("Mozilla Thunderbird", False, Apri(Parte1))
+            Assert.Equal(2, Messaggi.Count)
+        Finally
+            File.Move(Archiviatore & ".via", Archiviatore)
+        End Try
+    End Sub
     ''' <summary>A personal module backs up and restores its folder through CercaModulo.</summary>
     <Fact>
     Public Sub PersonalModuleIsBackedUpAndRestored()

@@ -54,6 +54,7 @@ Public Class LanguageUpdateTests
 
     <Fact>
     Public Sub DownloadWritesTheFileIntoLangAndToasts()
+        MyProject.Forms.Backup_Restore.Show()
         Dim Installata As String = Path.Combine(CartellaLingue, "eng.xml")
         Dim Originale As String = File.ReadAllText(Installata)
         Try
@@ -63,8 +64,15 @@ Public Class LanguageUpdateTests
             Assert.Equal("English", Avviso.Label1.Text)
             Assert.Equal(var_language_download_completed, Avviso.Label2.Text)
             Avviso.Close()
+
+            ' A file the server lacks leaves the installed one in place.
+            File.WriteAllText(Path.Combine(CartellaLingue, "zzz.xml"), "mia")
+            DownloadLanguageFileFromServer("zzz.xml", "Z")
+            Assert.Equal("mia", File.ReadAllText(Path.Combine(CartellaLingue, "zzz.xml")))
+            Assert.Equal(var_lingua_errore, Application.OpenForms.OfType(Of ToastNotification).Last().Label2.Text)
         Finally
             File.WriteAllText(Installata, Originale)
+            File.Delete(Path.Combine(CartellaLingue, "zzz.xml"))
         End Try
     End Sub
 
@@ -99,5 +107,22 @@ Public Class LanguageUpdateTests
         Loop
         Assert.Equal(File.ReadAllText(Path.Combine(Servite, "download/112")), File.ReadAllText(Installatore))
         Assert.Contains("-restore.exe", File.ReadAllText(Registro))
+
+        ' A download that fails is told and nothing is started.
+        File.Delete(Registro)
+        File.Move(Path.Combine(Servite, "download/112"), Path.Combine(Servite, "112"))
+        Try
+            Dim Avvisi As Integer = Application.OpenForms.OfType(Of ToastNotification).Count()
+            DownloadNewVersion()
+            Limite = Date.Now.AddSeconds(20)
+            Do Until Application.OpenForms.OfType(Of ToastNotification).Count() > Avvisi OrElse File.Exists(Registro) OrElse Date.Now > Limite
+                Application.DoEvents()
+                Threading.Thread.Sleep(50)
+            Loop
+            Assert.False(File.Exists(Registro))
+            Assert.Equal(var_lingua_errore, Application.OpenForms.OfType(Of ToastNotification).Last().Label2.Text)
+        Finally
+            File.Move(Path.Combine(Servite, "112"), Path.Combine(Servite, "download/112"))
+        End Try
     End Sub
 End Class

@@ -26,4 +26,16 @@ Public Class MainFormTests
         Next
         Principale.combo_software.SelectedIndex = Iniziale
     End Sub
+
+    <Fact>
+    Public Sub LogCopiesItsTextAndAnEmptyLogNothing()
+        Dim Registro As Log = MyProject.Forms.Log
+        Registro.Show()
+        Registro.text_log.Text = "riga"
+        Registro.btn_CopyToClipboard.PerformClick()
+        Registro.text_log.Text = ""
+        Registro.btn_CopyToClipboard.PerformClick()
+        Assert.Equal("riga", Clipboard.GetText())
+        Registro.Close()
+    End Sub
 End Class

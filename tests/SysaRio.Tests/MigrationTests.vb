@@ -76,6 +76,42 @@ Public Class MigrationTests
         Finestra.Close()
     End Sub
 
+    ''' <summary>Each source follows its own setting and every source offers destinations.</summary>
+    <Fact>
+    Public Sub SourcesFollowTheirSettingsAndEachOffersDestinations()
+        MySettings.Default.NaverWhale = False
+        Dim Finestra As Migrazione = MyProject.Forms.Migrazione
+        Try
+            Finestra.Show()
+            Dim Origini = Finestra.cmbMigrationSource.Items.Cast(Of String).ToList()
+            Assert.Contains("Microsoft Edge", Origini)
+            Assert.DoesNotContain("Naver Whale", Origini)
+            For Each Origine In Origini
+                Finestra.cmbMigrationSource.SelectedItem = Origine
+                Assert.NotEmpty(Finestra.cmbMigrationDestination.Items)
+            Next
+        Finally
+            MySettings.Default.NaverWhale = True
+            Finestra.Close()
+        End Try
+    End Sub
+
+    ''' <summary>A plain file is copied as it is; a copy that fails is told and the window unlocks.</summary>
+    <Fact>
+    Public Sub FailedPlainCopyIsToldAndUnlocksTheWindow()
+        MyProject.Forms.Backup_Restore.Show()
+        Dim Finestra As Migrazione = MyProject.Forms.Migrazione
+        Finestra.Show()
+        Finestra.txtFileOrigine.Text = CreaFile("migrazione/semplice.backup", "non un archivio")
+        Finestra.txtFileDestinazione.Text = ""
+        Finestra.btnAvvia.PerformClick()
+        Assert.True(Finestra.btnAvvia.Enabled)
+        Dim Notifica As ToastNotification = Application.OpenForms.OfType(Of ToastNotification).Last()
+        Assert.Equal(lang_selector.var_lingua_errore, Notifica.Label1.Text)
+        Notifica.Close()
+        Finestra.Close()
+    End Sub
+
     <Fact>
     Public Sub LeggiCommentoBackupAnswersForEachKindOfFile()
         Dim Operazioni As New migration.migration

@@ -21,11 +21,16 @@ Public Class PluginScannerTests
         Return Finestra.lstPlugins.Items.Cast(Of ListViewItem).Select(Function(r) String.Join("|", r.SubItems.Cast(Of ListViewItem.ListViewSubItem).Take(5).Select(Function(s) s.Text))).OrderBy(Function(t) t).ToArray()
     End Function
 
-    Private Sub CreaXpi(ByVal Percorso As String, ByVal Manifesto As String)
+    Private Sub CreaXpi(ByVal Percorso As String, ByVal Manifesto As String, Optional ByVal Messaggi As String = Nothing)
         Using Archivio As ZipArchive = ZipFile.Open(Percorso, ZipArchiveMode.Create)
             Using Scrittore As New StreamWriter(Archivio.CreateEntry("manifest.json").Open())
                 Scrittore.Write(Manifesto)
             End Using
+            If Messaggi IsNot Nothing Then
+                Using Scrittore As New StreamWriter(Archivio.CreateEntry("_locales/en/messages.json").Open())
+                    Scrittore.Write(Messaggi)
+                End Using
+            End If
         End Using
     End Sub
 
@@ -55,6 +60,23 @@ Public Class PluginScannerTests
         Assert.True(File.Exists(Path.Combine(Temp, "manifest.json")))
         MyProject.Forms.PluginScanner.Close()
         Assert.Empty(Directory.GetFileSystemEntries(Temp))
+    End Sub
+
+    ''' <summary>
+    ''' A packed extension's placeholder name comes from its locale file, and a known packed id
+    ''' gets its name from the lookup table even in a profile with no extension folders.
+    ''' </summary>
+    <Fact>
+    Public Sub FirefoxPackedNamesFromLocalesAndKnownIds()
+        Dim Cartella As String = Path.Combine(Casa, ".config/Mozilla/Firefox/Profiles/xyz.locali/extensions")
+        Directory.CreateDirectory(Cartella)
+        CreaXpi(Path.Combine(Cartella, "traduttore@prova.xpi"), "{""applications"": {""gecko"": {""id"": ""traduttore@prova""}}, ""name"": ""__MSG_extName__""}",
+                "{""description"": {""message"": ""Traduce""}, ""extName"": {""message"": ""Traduttore""}, ""extDescription"": {""message"": ""Traduce le pagine""}}")
+        CreaXpi(Path.Combine(Cartella, "firefox@tampermonkey.net.xpi"), "{""name"": ""__MSG_appName__""}")
+        Assert.Equal({"Tampermonkey|firefox@tampermonkey.net.xpi|The world's most popular userscript manager, with over 10 million users|Sicuro|xyz.locali",
+                      "Traduttore|traduttore@prova.xpi|Traduce le pagine|Sconosciuto|xyz.locali"}, Scansiona("Mozilla Firefox").Where(Function(r) r.EndsWith("|xyz.locali")))
+        MyProject.Forms.PluginScanner.Close()
+        Directory.Delete(Path.GetDirectoryName(Cartella), True)
     End Sub
 
     <Fact>

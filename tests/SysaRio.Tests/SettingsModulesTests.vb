@@ -94,6 +94,38 @@ Public Class SettingsModulesTests
         End Try
     End Sub
 
+    ''' <summary>With portable.txt beside the program, a new module goes to its Modules folder and is listed from there.</summary>
+    <Fact>
+    Public Sub ConPortableIlModuloStaAccantoAlProgramma()
+        MyProject.Forms.Backup_Restore.Show()
+        Dim Marcatore As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "portable.txt")
+        Dim Modulo As String = var.ZalvaraPortableModFolder & "Portatile.mdl"
+        File.WriteAllText(Marcatore, "")
+        Directory.CreateDirectory(var.ZalvaraPortableModFolder)
+        Dim Chiudi As New Windows.Forms.Timer With {.Interval = 50}
+        AddHandler Chiudi.Tick, Sub()
+                                    For Each Finestra In Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal).ToList()
+                                        Finestra.DialogResult = DialogResult.OK
+                                    Next
+                                End Sub
+        Try
+            Dim Nuovo As Aggiungi_Software = MyProject.Forms.Aggiungi_Software
+            Nuovo.Show()
+            Nuovo.txt_nome_software.Text = "Portatile"
+            Nuovo.txt_nome_file.Text = "portatile"
+            Nuovo.txt_cartella.Text = Path.Combine(Casa, "Portatile")
+            Chiudi.Start()
+            Nuovo.btn_crea_modulo.PerformClick()
+            Assert.True(File.Exists(Modulo))
+            Assert.Contains("Portatile", MyProject.Forms.Impostazioni.chklstModuliPersonali.Items.Cast(Of Object).Select(Function(i) i.ToString()))
+        Finally
+            Chiudi.Dispose()
+            File.Delete(Marcatore)
+            File.Delete(Modulo)
+            File.Delete(var.ZalvaraModFolder & "Portatile.mdl")
+        End Try
+    End Sub
+
     <Fact>
     Public Sub AnnullaScartaLeModifiche()
         Dim Finestra As Impostazioni = MyProject.Forms.Impostazioni
