@@ -78,6 +78,7 @@ Partial Module ottimizzazione
                     Next
                 End If
             Catch ex As Exception
+                MessageBox.Show(ex.Message, var_lingua_errore, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
             ScansionaThorium()
         End If
@@ -186,6 +187,7 @@ Partial Module ottimizzazione
                     Next
                 End If
             Catch ex As Exception
+                MessageBox.Show(ex.Message, var_lingua_errore, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
             ' Rescans so the list shows sizes after deletion.
             ScansionaMercury()
@@ -283,6 +285,7 @@ Partial Module ottimizzazione
                     Next
                 End If
             Catch ex As Exception
+                MessageBox.Show(ex.Message, var_lingua_errore, MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
             ScansionaFloorP()
         End If
