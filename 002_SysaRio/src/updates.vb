@@ -211,15 +211,11 @@ Module updates
 
         Try
             ' Fetched into the system's temporary folder first, so a failed download leaves the installed file in place.
-            My.Computer.Network.DownloadFile("https://www.vendor.example/localizations/hbr/" & SelectedLanguageFile, IO.Path.Combine(IO.Path.GetTempPath(), SelectedLanguageFile), "", "", False, 100000, True)
-            If My.Computer.FileSystem.FileExists(My.Application.Info.DirectoryPath & "\lang\" & SelectedLanguageFile) Then
-                My.Computer.FileSystem.DeleteFile(My.Application.Info.DirectoryPath & "\lang\" & SelectedLanguageFile)
-            End If
-            My.Computer.FileSystem.CopyFile(IO.Path.Combine(IO.Path.GetTempPath(), SelectedLanguageFile), My.Application.Info.DirectoryPath + "\lang\" + SelectedLanguageFile)
-            If My.Computer.FileSystem.FileExists(My.Application.Info.DirectoryPath & "\lang\" & SelectedLanguageFile) Then
-                Dim myNotification As New ToastNotification(SelectedLanguageName, var_language_download_completed, My.Resources.logo150_2024)
-                myNotification.Show()
-            End If
+            Dim Scaricato As String = IO.Path.Combine(IO.Path.GetTempPath(), SelectedLanguageFile)
+            My.Computer.Network.DownloadFile("https://www.vendor.example/localizations/hbr/" & SelectedLanguageFile, Scaricato, "", "", False, 100000, True)
+            My.Computer.FileSystem.CopyFile(Scaricato, My.Application.Info.DirectoryPath + "\lang\" + SelectedLanguageFile, True)
+            Dim myNotification As New ToastNotification(SelectedLanguageName, var_language_download_completed, My.Resources.logo150_2024)
+            myNotification.Show()
         Catch ex As Exception
             Dim myNotification As New ToastNotification(var_lingua_notice1, var_lingua_errore, My.Resources.logo150_2024)
             myNotification.Show()
