@@ -85,7 +85,7 @@ Partial Module ottimizzazione
         ' Runs before any Items.Add call in this method.
         AzzeraDati()
         Dim valori As New optimization.GoogleChromeClass
-        valori = Ottimizzazione.NortonPrivateBrowserOptimizazion(My.Settings.NortonPrivateBrowser_path)
+        valori = Ottimizzazione.NortonPrivateBrowserOptimization(My.Settings.NortonPrivateBrowser_path)
         ' The labels come from the language variables, while the three cache labels below are
         ' fixed English text.
         Ottimizza.listSoftwareInfo.Items.Add(varLinguaVersioneSoftware & ": " & valori.Version)
@@ -104,7 +104,7 @@ Partial Module ottimizzazione
     ''' </summary>
     Public Sub OttimizzaNortonPrivateBrowser()
         Dim valori As New optimization.GoogleChromeClass
-        valori = Ottimizzazione.NortonPrivateBrowserOptimizazion(My.Settings.NortonPrivateBrowser_path)
+        valori = Ottimizzazione.NortonPrivateBrowserOptimization(My.Settings.NortonPrivateBrowser_path)
         ' This relies on the three items from ScansionaNortonPrivateBrowser being present in their
         ' original order.
         If Ottimizza.listSoftwareOptimization.Items.Count <> Nothing Then
@@ -222,7 +222,7 @@ Partial Module ottimizzazione
     Public Sub ScansionaAvastSecureBrowser()
         AzzeraDati()
         Dim valori As New optimization.GoogleChromeClass
-        valori = Ottimizzazione.AvastSecureBrowserOptimizazion(My.Settings.AvastSecureBrowser_path)
+        valori = Ottimizzazione.AvastSecureBrowserOptimization(My.Settings.AvastSecureBrowser_path)
         Ottimizza.listSoftwareInfo.Items.Add(varLinguaVersioneSoftware & ": " & valori.Version)
         Ottimizza.listSoftwareInfo.Items.Add(varLinguaCartellaProfiloLocale & ": " & valori.LocalProfileFolder)
         Ottimizza.listSoftwareInfo.Items.Add(varLinguaCartellaProfiloLocaleSize & ": " & valori.LocalProfileFolderSize)
@@ -236,7 +236,7 @@ Partial Module ottimizzazione
     ''' </summary>
     Public Sub OttimizzaAvastSecureBrowser()
         Dim valori As New optimization.GoogleChromeClass
-        valori = Ottimizzazione.AvastSecureBrowserOptimizazion(My.Settings.AvastSecureBrowser_path)
+        valori = Ottimizzazione.AvastSecureBrowserOptimization(My.Settings.AvastSecureBrowser_path)
         If Ottimizza.listSoftwareOptimization.Items.Count <> Nothing Then
             Try
 
@@ -287,7 +287,7 @@ Partial Module ottimizzazione
     Public Sub ScansionaAVGSecureBrowser()
         AzzeraDati()
         Dim valori As New optimization.GoogleChromeClass
-        valori = Ottimizzazione.AVGSecureBrowserOptimizazion(My.Settings.AVGSecureBrowser_path)
+        valori = Ottimizzazione.AVGSecureBrowserOptimization(My.Settings.AVGSecureBrowser_path)
         Ottimizza.listSoftwareInfo.Items.Add(varLinguaVersioneSoftware & ": " & valori.Version)
         Ottimizza.listSoftwareInfo.Items.Add(varLinguaCartellaProfiloLocale & ": " & valori.LocalProfileFolder)
         Ottimizza.listSoftwareInfo.Items.Add(varLinguaCartellaProfiloLocaleSize & ": " & valori.LocalProfileFolderSize)

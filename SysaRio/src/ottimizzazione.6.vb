@@ -11,7 +11,7 @@ Partial Module ottimizzazione
         Dim Software As New optimization.GoogleChromeClass
         ' Folder paths come from a fresh read of the configured path, not from the text shown in
         ' the list.
-        Software = Ottimizzazione.AVGSecureBrowserOptimizazion(My.Settings.AVGSecureBrowser_path)
+        Software = Ottimizzazione.AVGSecureBrowserOptimization(My.Settings.AVGSecureBrowser_path)
         ' With no scan shown there is nothing ticked to read, so nothing is deleted and no rescan
         ' happens.
         If Ottimizza.listSoftwareOptimization.Items.Count = 0 Then
@@ -84,7 +84,7 @@ Partial Module ottimizzazione
     Public Sub ScansionaAviraSecureBrowser()
         AzzeraDati()
         Dim Software As New optimization.GoogleChromeClass
-        Software = Ottimizzazione.AviraSecureBrowserOptimizazion(My.Settings.AviraSecureBrowser_path)
+        Software = Ottimizzazione.AviraSecureBrowserOptimization(My.Settings.AviraSecureBrowser_path)
         Ottimizza.listSoftwareInfo.Items.Add(lang_selector.varLinguaVersioneSoftware & ": " & Software.Version)
         Ottimizza.listSoftwareInfo.Items.Add(lang_selector.varLinguaCartellaProfiloLocale & ": " & Software.LocalProfileFolder)
         Ottimizza.listSoftwareInfo.Items.Add(lang_selector.varLinguaCartellaProfiloLocaleSize & ": " & Software.LocalProfileFolderSize)
@@ -99,7 +99,7 @@ Partial Module ottimizzazione
     ''' </summary>
     Public Sub OttimizzaAviraSecureBrowser()
         Dim Software As New optimization.GoogleChromeClass
-        Software = Ottimizzazione.AviraSecureBrowserOptimizazion(My.Settings.AviraSecureBrowser_path)
+        Software = Ottimizzazione.AviraSecureBrowserOptimization(My.Settings.AviraSecureBrowser_path)
         If Ottimizza.listSoftwareOptimization.Items.Count = 0 Then
             Exit Sub
         End If
@@ -159,7 +159,7 @@ Partial Module ottimizzazione
     Public Sub ScansionaSRWareIron()
         AzzeraDati()
         Dim Software As New optimization.GoogleChromeClass
-        Software = Ottimizzazione.SRWareIronOptimizazion(My.Settings.srwareiron_path)
+        Software = Ottimizzazione.SRWareIronOptimization(My.Settings.srwareiron_path)
         Ottimizza.listSoftwareInfo.Items.Add(lang_selector.varLinguaVersioneSoftware & ": " & Software.Version)
         Ottimizza.listSoftwareInfo.Items.Add(lang_selector.varLinguaCartellaProfiloLocale & ": " & Software.LocalProfileFolder)
         Ottimizza.listSoftwareInfo.Items.Add(lang_selector.varLinguaCartellaProfiloLocaleSize & ": " & Software.LocalProfileFolderSize)
@@ -173,7 +173,7 @@ Partial Module ottimizzazione
     ''' </summary>
     Public Sub OttimizzaSRWareIron()
         Dim Software As New optimization.GoogleChromeClass
-        Software = Ottimizzazione.SRWareIronOptimizazion(My.Settings.srwareiron_path)
+        Software = Ottimizzazione.SRWareIronOptimization(My.Settings.srwareiron_path)
         If Ottimizza.listSoftwareOptimization.Items.Count = 0 Then
             Exit Sub
         End If

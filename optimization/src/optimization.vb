@@ -45,7 +45,7 @@ Public Class optimization
         Return Chromium(Of GoogleChromeClass)(Path, "chrome.exe", Local & "\Chromium\User Data")
     End Function
 
-    Public Function NortonPrivateBrowserOptimizazion(ByVal Path As String) As GoogleChromeClass
+    Public Function NortonPrivateBrowserOptimization(ByVal Path As String) As GoogleChromeClass
         Return Chromium(Of GoogleChromeClass)(Path, "NortonBrowser.exe", Local & "\Norton\Browser\User Data")
     End Function
 
@@ -53,19 +53,19 @@ Public Class optimization
         Return Chromium(Of GoogleChromeClass)(Path, "catsxp.exe", Local & "\Catsxp\User Data")
     End Function
 
-    Public Function AvastSecureBrowserOptimizazion(ByVal Path As String) As GoogleChromeClass
+    Public Function AvastSecureBrowserOptimization(ByVal Path As String) As GoogleChromeClass
         Return Chromium(Of GoogleChromeClass)(Path, "AvastBrowser.exe", Local & "\AVAST Software\Browser\User Data")
     End Function
 
-    Public Function AVGSecureBrowserOptimizazion(ByVal Path As String) As GoogleChromeClass
+    Public Function AVGSecureBrowserOptimization(ByVal Path As String) As GoogleChromeClass
         Return Chromium(Of GoogleChromeClass)(Path, "AVGBrowser.exe", Local & "\AVG\Browser\User Data")
     End Function
 
-    Public Function AviraSecureBrowserOptimizazion(ByVal Path As String) As GoogleChromeClass
+    Public Function AviraSecureBrowserOptimization(ByVal Path As String) As GoogleChromeClass
         Return Chromium(Of GoogleChromeClass)(Path, "AviraBrowser.exe", Local & "\Avira\Browser\User Data")
     End Function
 
-    Public Function SRWareIronOptimizazion(ByVal Path As String) As GoogleChromeClass
+    Public Function SRWareIronOptimization(ByVal Path As String) As GoogleChromeClass
         Return Chromium(Of GoogleChromeClass)(Path, "chrome.exe", Local & "\Chromium\User Data")
     End Function
 
