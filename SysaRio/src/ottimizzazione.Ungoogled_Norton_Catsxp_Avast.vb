@@ -5,6 +5,25 @@ Partial Module ottimizzazione
 #Region "UngoogledChromium"
 
     ''' <summary>
+    ''' Same three items, in the same order, as ScansionaThorium.
+    ''' </summary>
+    Public Sub ScansionaUngoogledChromium()
+        AzzeraDati()
+        'Trovo il percorso dove risiede l'eseguibile
+        TrovaPercorsoEseguibile("Ungoogled Chromium")
+        Dim TC As New optimization.GoogleChromeClass
+        TC = ottimizzazione.UngoogledChromiumOptimization(My.Settings.UngoogledChromium_path)
+        With Ottimizza
+            .listSoftwareInfo.Items.Add(varLinguaVersioneSoftware & ": " & TC.Version)
+            .listSoftwareInfo.Items.Add(varLinguaCartellaProfiloLocale & ": " & TC.LocalProfileFolder)
+            .listSoftwareInfo.Items.Add(varLinguaCartellaProfiloLocaleSize & ": " & TC.LocalProfileFolderSize)
+            .listSoftwareOptimization.Items.Add("Cache: " & TC.CacheFolderSize, True)
+            .listSoftwareOptimization.Items.Add("Application Cache: " & TC.ApplicationCacheFolderSize, True)
+            .listSoftwareOptimization.Items.Add("Media Cache: " & TC.MediaCacheFolderSize, True)
+        End With
+    End Sub
+
+    ''' <summary>
     ''' Permanently empties the cache folders the user has checked for this browser, then refreshes
     ''' the figures.
     ''' </summary>
@@ -274,26 +293,6 @@ Partial Module ottimizzazione
             End Try
             ScansionaAvastSecureBrowser()
         End If
-    End Sub
-
-#End Region
-
-#Region "AVGSecureBrowser"
-
-    ''' <summary>
-    ''' Same layout as ScansionaNortonPrivateBrowser, and the item order must stay the same for any
-    ''' method that reads these checks by index.
-    ''' </summary>
-    Public Sub ScansionaAVGSecureBrowser()
-        AzzeraDati()
-        Dim valori As New optimization.GoogleChromeClass
-        valori = Ottimizzazione.AVGSecureBrowserOptimization(My.Settings.AVGSecureBrowser_path)
-        Ottimizza.listSoftwareInfo.Items.Add(varLinguaVersioneSoftware & ": " & valori.Version)
-        Ottimizza.listSoftwareInfo.Items.Add(varLinguaCartellaProfiloLocale & ": " & valori.LocalProfileFolder)
-        Ottimizza.listSoftwareInfo.Items.Add(varLinguaCartellaProfiloLocaleSize & ": " & valori.LocalProfileFolderSize)
-        Ottimizza.listSoftwareOptimization.Items.Add("Cache: " & valori.CacheFolderSize, True)
-        Ottimizza.listSoftwareOptimization.Items.Add("Application Cache: " & valori.ApplicationCacheFolderSize, True)
-        Ottimizza.listSoftwareOptimization.Items.Add("Media Cache: " & valori.MediaCacheFolderSize, True)
     End Sub
 
 #End Region

@@ -4,6 +4,24 @@ Imports System.Windows.Forms.VisualStyles.VisualStyleElement.Window
 Imports Microsoft.VisualBasic.FileIO.FileSystem
 
 Partial Module ottimizzazione
+'-----------------------------------------------------------------------------------------
+' VIVALDI
+'-----------------------------------------------------------------------------------------
+    Public Sub ScansionaVivaldi()
+        AzzeraDati()
+        ' VivaldiOptimization returns a GoogleChromeClass. Vivaldi therefore gets the same three
+        ' entries in the same order as Chrome.
+        Dim VivaldiP As New optimization.GoogleChromeClass
+        VivaldiP = Ottimizzazione.VivaldiOptimization(My.Settings.vivaldi_path)
+        Ottimizza.listSoftwareInfo.Items.Add(varLinguaVersioneSoftware & ": " & VivaldiP.Version)
+        Ottimizza.listSoftwareInfo.Items.Add(varLinguaCartellaProfiloLocale & ": " & VivaldiP.LocalProfileFolder)
+        Ottimizza.listSoftwareInfo.Items.Add(varLinguaCartellaProfiloLocaleSize & ": " & VivaldiP.LocalProfileFolderSize)
+
+        Ottimizza.listSoftwareOptimization.Items.Add("Cache: " & VivaldiP.CacheFolderSize, True)
+        Ottimizza.listSoftwareOptimization.Items.Add("Application Cache: " & VivaldiP.ApplicationCacheFolderSize, True)
+        Ottimizza.listSoftwareOptimization.Items.Add("Media Cache: " & VivaldiP.MediaCacheFolderSize, True)
+    End Sub
+
     Sub OttimizzaVivaldi()
         Dim outputOttimizzazione As New optimization.GoogleChromeClass
         outputOttimizzazione = Ottimizzazione.VivaldiOptimization(My.Settings.vivaldi_path)

@@ -293,27 +293,4 @@ Partial Module ottimizzazione
 
 #End Region
 
-#Region "Ungoogled Chromium"
-
-    ''' <summary>
-    ''' Same three items, in the same order, as ScansionaThorium.
-    ''' </summary>
-    Public Sub ScansionaUngoogledChromium()
-        AzzeraDati()
-        'Trovo il percorso dove risiede l'eseguibile
-        TrovaPercorsoEseguibile("Ungoogled Chromium")
-        Dim TC As New optimization.GoogleChromeClass
-        TC = ottimizzazione.UngoogledChromiumOptimization(My.Settings.UngoogledChromium_path)
-        With Ottimizza
-            .listSoftwareInfo.Items.Add(varLinguaVersioneSoftware & ": " & TC.Version)
-            .listSoftwareInfo.Items.Add(varLinguaCartellaProfiloLocale & ": " & TC.LocalProfileFolder)
-            .listSoftwareInfo.Items.Add(varLinguaCartellaProfiloLocaleSize & ": " & TC.LocalProfileFolderSize)
-            .listSoftwareOptimization.Items.Add("Cache: " & TC.CacheFolderSize, True)
-            .listSoftwareOptimization.Items.Add("Application Cache: " & TC.ApplicationCacheFolderSize, True)
-            .listSoftwareOptimization.Items.Add("Media Cache: " & TC.MediaCacheFolderSize, True)
-        End With
-    End Sub
-
-#End Region
-
 End Module

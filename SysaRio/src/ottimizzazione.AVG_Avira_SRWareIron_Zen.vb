@@ -4,6 +4,22 @@ Imports System.Security
 Partial Module ottimizzazione
 
     ''' <summary>
+    ''' Same layout as ScansionaNortonPrivateBrowser, and the item order must stay the same for any
+    ''' method that reads these checks by index.
+    ''' </summary>
+    Public Sub ScansionaAVGSecureBrowser()
+        AzzeraDati()
+        Dim valori As New optimization.GoogleChromeClass
+        valori = Ottimizzazione.AVGSecureBrowserOptimization(My.Settings.AVGSecureBrowser_path)
+        Ottimizza.listSoftwareInfo.Items.Add(varLinguaVersioneSoftware & ": " & valori.Version)
+        Ottimizza.listSoftwareInfo.Items.Add(varLinguaCartellaProfiloLocale & ": " & valori.LocalProfileFolder)
+        Ottimizza.listSoftwareInfo.Items.Add(varLinguaCartellaProfiloLocaleSize & ": " & valori.LocalProfileFolderSize)
+        Ottimizza.listSoftwareOptimization.Items.Add("Cache: " & valori.CacheFolderSize, True)
+        Ottimizza.listSoftwareOptimization.Items.Add("Application Cache: " & valori.ApplicationCacheFolderSize, True)
+        Ottimizza.listSoftwareOptimization.Items.Add("Media Cache: " & valori.MediaCacheFolderSize, True)
+    End Sub
+
+    ''' <summary>
     ''' Deletes the ticked entries of the optimization list by their position, then rescans so the
     ''' sizes shown reflect what is left.
     ''' </summary>
