@@ -43,7 +43,7 @@ Partial Module ottimizzazione
         ' With no items, GetItemChecked(0) would throw, so nothing runs until a scan has filled
         ' the list.
         If Ottimizza.listSoftwareOptimization.Items.Count <> 0 Then
-            ' The first exception ends all remaining categories without a message. The scan below
+            ' The first exception is shown and ends all remaining categories. The scan below
             ' still runs, so the sizes show what was actually removed.
             Try
                 '----------------------Cache
@@ -141,7 +141,7 @@ Partial Module ottimizzazione
                     minid = True
                 End If
             Next
-            ' The first exception ends all remaining categories without a message. The rescan
+            ' The first exception is shown and ends all remaining categories. The rescan
             ' below still runs.
             Try
                 '----------------------Crash Reports

@@ -38,7 +38,7 @@ Partial Module ottimizzazione
         ' ScansionaUngoogledChromium adds them.
         If Ottimizza.listSoftwareOptimization.Items.Count <> Nothing Then
             ' Any exception from a lookup or a deletion skips the rest of this block, including
-            ' the later folders, and nothing is reported. The rescan after End Try still runs, so
+            ' the later folders, and its message is shown. The rescan after End Try still runs, so
             ' the sizes shown reflect whatever was actually removed.
             Try
 

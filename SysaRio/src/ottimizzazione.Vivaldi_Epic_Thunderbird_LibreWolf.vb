@@ -200,7 +200,7 @@ Partial Module ottimizzazione
             Next
 
             ' One Try covers every category. The first exception, such as a locked file or a
-            ' missing folder, skips all later categories without a message. The rescan after End
+            ' missing folder, is shown and skips all later categories. The rescan after End
             ' Try still runs.
             Try
                 If hasCrashReports Then
@@ -330,8 +330,8 @@ Partial Module ottimizzazione
                     hasMiniDumps = True
                 End If
             Next
-            ' One Try covers every category. The first exception skips all later categories
-            ' without a message, and the rescan after End Try still runs.
+            ' One Try covers every category. The first exception is shown and skips all later
+            ' categories, and the rescan after End Try still runs.
             Try
                 If hasCrashReports Then
                     ' The size comes from the fresh LibreWolfOptimization call above, not from the

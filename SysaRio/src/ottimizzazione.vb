@@ -72,7 +72,7 @@ Partial Module ottimizzazione
         Next
 
         ' One Try covers all three steps. A failure while deleting bookmarks skips cache and
-        ' thumbnails, the error is discarded, and the rescan below still runs.
+        ' thumbnails, the error is shown, and the rescan below still runs.
         Try
             'Elimina backup dei segnalibri
             If pm_bookmark = True Then
