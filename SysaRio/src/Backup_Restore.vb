@@ -22,7 +22,7 @@ Public Class Backup_Restore
     ''' SelectedIndexChanged, which builds the info panel from the varLingua_ values, so the
     ''' language steps come before it.
     ''' </summary>
-    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub Backup_Restore_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         'al caricamento della finestra principale inseriamo anche il numero di versione corrente
         Me.Text = Me.Text & " " & var_versione_corrente
 

@@ -53,7 +53,7 @@ Public Class Lingua
     ''' <summary>
     ''' The chosen display name becomes the code saved in settings and the key for the flag image.
     ''' </summary>
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles button_imposta_lingua.Click
+    Private Sub button_imposta_lingua_Click(sender As Object, e As EventArgs) Handles button_imposta_lingua.Click
         Dim lingua_scelta As String = combo_scelta_lingua.Text
 
         Try
