@@ -75,13 +75,13 @@ Public Class ToastNotification
     Private Sub ToastNotification_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         ' Plays a 600 ms animation before the form closes. It runs for both the timer and the
         ' button, since both call Close.
-        AnimateWindow(Me.Handle, 600, 589824)
+        AnimateWindow(Me.Handle, 600, AW_HIDE Or AW_BLEND)
 
     End Sub
 
     Private Sub ToastNotification_Load(sender As Object, e As EventArgs) Handles Me.Load
         ' Plays a 300 ms animation when the form loads.
-        AnimateWindow(Me.Handle, 300, 393224)
+        AnimateWindow(Me.Handle, 300, AW_ACTIVATE Or AW_SLIDE Or AW_VER_NEGATIVE)
     End Sub
 
     ''' <summary>
