@@ -273,8 +273,8 @@ Public Class Migrazione
     Private Sub BtnAvvia_Click(sender As Object, e As EventArgs) Handles btnAvvia.Click
         ' LeggiCommentoBackup returns "HBR_FILENOTEXISTS", "HBR_ERROR", an empty string, or a
         ' browser name that is compared with the selected source below.
-        Dim ConversioneTipo As String = OperazioniMigrazione.LeggiCommentoBackup(txtFileOrigine.Text)
-        Select Case ConversioneTipo
+        Dim CommentoBackup As String = OperazioniMigrazione.LeggiCommentoBackup(txtFileOrigine.Text)
+        Select Case CommentoBackup
 
             Case "HBR_FILENOTEXISTS"
                 Dim NotificaPopup As New ToastNotification(lang_selector.var_lingua_errore, lang_selector.varLinguaOrigineNonTrovata, My.Resources.Resources.error_icon)
@@ -288,7 +288,7 @@ Public Class Migrazione
                 ' Conversion runs only when the browser recorded in the backup equals the selected
                 ' source name exactly. The timer starts before the call, so the Tick handler is
                 ' what reports the outcome and re-enables the controls on this path.
-                If cmbMigrationSource.Text = ConversioneTipo Then
+                If cmbMigrationSource.Text = CommentoBackup Then
                     TimerMigrazione.Enabled = True
                     TimerMigrazione.Start()
                     DisattivaElementi()
@@ -297,14 +297,14 @@ Public Class Migrazione
                 Else
                     ' An empty name is reported as a corrupted source file rather than as a
                     ' browser mismatch.
-                    If ConversioneTipo = "" Then
+                    If CommentoBackup = "" Then
                         Dim NotificaPopup As New ToastNotification(var.conSoftwareName, lang_selector.varLinguaOrigineCorrotta, My.Resources.Resources.error_icon)
                         NotificaPopup.Show()
 
                     Else
                         ' Placeholder {0} is the selected source browser and {1} is the browser
                         ' read from the backup.
-                        MessageBox.Show(String.Format(lang_selector.varLinguaFileOrigineDifferente + vbNewLine + lang_selector.varLinguaSoftwareSelezionato + vbNewLine + lang_selector.varLinguaBackupSelezionato, cmbMigrationSource.Text, ConversioneTipo))
+                        MessageBox.Show(String.Format(lang_selector.varLinguaFileOrigineDifferente + vbNewLine + lang_selector.varLinguaSoftwareSelezionato + vbNewLine + lang_selector.varLinguaBackupSelezionato, cmbMigrationSource.Text, CommentoBackup))
                     End If
 
                 End If

@@ -128,7 +128,7 @@ Module Module_7Zip
         ElseIf e.Result IsNot Nothing Then
             MessageBox.Show(String.Format(varLingua_SoftwareErrato, software_name, e.Result))
         Else
-            progressbar_textvb.text_complete()
+            NotificaCompletamento.text_complete()
         End If
         Backup_Restore.MostraInterfaccia()
     End Sub

@@ -40,17 +40,17 @@ Module TwoFolderSoftware
             ' Does nothing if the folder already exists.
             My.Computer.FileSystem.CreateDirectory(System.Environment.GetFolderPath(System.Environment.SpecialFolder.ApplicationData) & "\Zalvara\Backup & Restore\temp")
             ' File.Create overwrites an existing file of this name.
-            Dim streamCount As FileStream = File.Create(filename)
+            Dim streamBackup As FileStream = File.Create(filename)
 
-            Dim streamCountLocal As FileStream = File.Create(System.Environment.GetFolderPath(System.Environment.SpecialFolder.ApplicationData) & "\Zalvara\Backup & Restore\temp\local.zip")
-            Dim streamCountRoaming As FileStream = File.Create(System.Environment.GetFolderPath(System.Environment.SpecialFolder.ApplicationData) & "\Zalvara\Backup & Restore\temp\roaming.zip")
+            Dim streamLocal As FileStream = File.Create(System.Environment.GetFolderPath(System.Environment.SpecialFolder.ApplicationData) & "\Zalvara\Backup & Restore\temp\local.zip")
+            Dim streamRoaming As FileStream = File.Create(System.Environment.GetFolderPath(System.Environment.SpecialFolder.ApplicationData) & "\Zalvara\Backup & Restore\temp\roaming.zip")
 
 
             ' The file streams are closed in Finally as well, so a failure part-way leaves no file locked.
             Try
-                Dim compressedStream As ZipOutputStream = New ZipOutputStream(streamCount)
-                Dim compressedStreamLocal As ZipOutputStream = New ZipOutputStream(streamCountLocal)
-                Dim compressedStreamRoaming As ZipOutputStream = New ZipOutputStream(streamCountRoaming)
+                Dim compressedStream As ZipOutputStream = New ZipOutputStream(streamBackup)
+                Dim compressedStreamLocal As ZipOutputStream = New ZipOutputStream(streamLocal)
+                Dim compressedStreamRoaming As ZipOutputStream = New ZipOutputStream(streamRoaming)
 
                 compressedStream.SetLevel(3) 'Move between 1-9 for compression 
                 compressedStreamLocal.SetLevel(3) 'Move between 1-9 for compression 
@@ -90,9 +90,9 @@ Module TwoFolderSoftware
                 My.Computer.FileSystem.DeleteFile(System.Environment.GetFolderPath(System.Environment.SpecialFolder.ApplicationData) & "\Zalvara\Backup & Restore\temp\roaming.zip", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently, FileIO.UICancelOption.DoNothing)
                 worker.ReportProgress(100) 'Report progress to the UI 
             Finally
-                streamCount.Close()
-                streamCountLocal.Close()
-                streamCountRoaming.Close()
+                streamBackup.Close()
+                streamLocal.Close()
+                streamRoaming.Close()
             End Try
         End If
     End Sub
@@ -124,7 +124,7 @@ Module TwoFolderSoftware
         ElseIf Not (e.Error Is Nothing) Then
             Backup_Restore.MostraInterfaccia()
         Else
-            progressbar_textvb.text_complete()
+            NotificaCompletamento.text_complete()
             Backup_Restore.MostraInterfaccia()
         End If
     End Sub
@@ -305,7 +305,7 @@ Module TwoFolderSoftware
         ElseIf e.Error IsNot Nothing Then
             Backup_Restore.MostraInterfaccia()
         Else
-            progressbar_textvb.text_complete()
+            NotificaCompletamento.text_complete()
             Backup_Restore.MostraInterfaccia()
         End If
     End Sub

@@ -210,8 +210,8 @@ Public Class ZalvaraTopTab
         Dim Dot2 As New Point(CInt(BitmapChiusuraLarghezza - Penna.Width - 2), CInt(Penna.Width + 1))
         Dim Dot3 As New Point(CInt(BitmapChiusuraLarghezza - Penna.Width - 2), CInt(BitmapChiusuraAltezza - Penna.Width - 2))
         Dim Dot4 As New Point(CInt(Penna.Width + 1), CInt(BitmapChiusuraAltezza - Penna.Width - 2))
-        Dim TestoAttivaBrush As Brush = System.Drawing.Brushes.White
-        Dim TestoAttivaPen As New Pen(Color.Red, 2) 'Pennello per la X
+        Dim ChiusuraAttivaBrush As Brush = System.Drawing.Brushes.White
+        Dim ChiusuraAttivaPen As New Pen(Color.Red, 2) 'Pennello per la X
         Dim ChiusuraDefaultBrush As Brush = System.Drawing.Brushes.LightGray
         Dim ChiusuraDefaultPen As New Pen(Color.DimGray, 2) 'Pennello per la X
         Dim ChiusuraOverBrush As Brush = System.Drawing.Brushes.Red
@@ -219,11 +219,11 @@ Public Class ZalvaraTopTab
 
         Using g As Graphics = Graphics.FromImage(BitmapChiusuraAttiva)
             'Attiva
-            g.FillRectangle(TestoAttivaBrush, BitmapChiusuraAttiva.GetBounds(GraphicsUnit.Pixel))
+            g.FillRectangle(ChiusuraAttivaBrush, BitmapChiusuraAttiva.GetBounds(GraphicsUnit.Pixel))
             ' The size is reduced by the pen width so the border stays inside the 16-pixel bitmap.
             g.DrawRectangle(Penna, 0, 0, BitmapChiusuraLarghezza - Penna.Width, BitmapChiusuraAltezza - Penna.Width)
-            g.DrawLine(TestoAttivaPen, Dot1, Dot3)
-            g.DrawLine(TestoAttivaPen, Dot2, Dot4)
+            g.DrawLine(ChiusuraAttivaPen, Dot1, Dot3)
+            g.DrawLine(ChiusuraAttivaPen, Dot2, Dot4)
         End Using
 
         Using g As Graphics = Graphics.FromImage(BitmapChiusuraDefault)
@@ -242,7 +242,7 @@ Public Class ZalvaraTopTab
             g.DrawLine(ChiusuraOverPen, Dot2, Dot4)
         End Using
         Penna.Dispose()
-        TestoAttivaPen.Dispose()
+        ChiusuraAttivaPen.Dispose()
         ChiusuraDefaultPen.Dispose()
         ChiusuraOverPen.Dispose()
 

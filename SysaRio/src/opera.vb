@@ -41,11 +41,11 @@ Module opera
         Backup_Restore.SaveFileDialog1.FileName = varSoftware & CreaDataSalvataggio(My.Settings.DateFormat)
 
         'processo di controllo se il processo è avviato'
-        Dim DDD As System.Diagnostics.Process() = Process.GetProcesses()
+        Dim Processi As System.Diagnostics.Process() = Process.GetProcesses()
         ' Process names are compared case-insensitively. Any match stops both backup and restore
         ' before a dialog opens.
-        For i As Integer = 0 To DDD.Length - 1
-            If UCase(DDD(i).ProcessName) = UCase(Filename) Then
+        For i As Integer = 0 To Processi.Length - 1
+            If UCase(Processi(i).ProcessName) = UCase(Filename) Then
 
                 If Backup_Restore.radio_backup.Checked = True Then
                     MessageBox.Show(var_lingua_errore3 & " " & varSoftware & " " & var_lingua_errore4)
@@ -217,7 +217,7 @@ Module opera
             ' The staging archives are removed only on success. If an earlier step throws, they
             ' stay in the temp folder.
             My.Computer.FileSystem.DeleteFile(DirectoryMailTemp, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
-            progressbar_textvb.text_complete()
+            NotificaCompletamento.text_complete()
         Catch ex As Exception
             MessageBox.Show(ex.Message)
 
@@ -287,7 +287,7 @@ Module opera
                 Extracting_Mail.WaitForExit()
             End While
             If Extracting_Mail.ExitCode <> 0 Then Throw New IO.IOException(var_lingua_errore6 & " " & DestinationFile)
-            progressbar_textvb.text_complete()
+            NotificaCompletamento.text_complete()
 
         Catch ex As Exception
             MessageBox.Show(ex.Message)

@@ -167,21 +167,21 @@ Module plugin_scanner
     End Sub
 
     ''' <summary>
-    ''' The argument holds JSON text, not a folder. The keys are tried in this order and the first
-    ''' one present wins. A key that has no message child throws, and the caller catches that.
+    ''' The keys are tried in this order and the first one present wins. A key that has no message
+    ''' child throws, and the caller catches that.
     ''' </summary>
-    Public Function GoogleExtName(JsonFolder As String) As String
+    Public Function GoogleExtName(TestoJson As String) As String
         Dim varrestituito As String = Nothing
 
-        Dim jsonResult4 As JObject = JObject.Parse(JsonFolder)
-        If jsonResult4("appName") IsNot Nothing Then
-            varrestituito = jsonResult4("appName")("message").ToString()
-        ElseIf jsonResult4("name") IsNot Nothing Then
-            varrestituito = jsonResult4("name")("message").ToString()
-        ElseIf jsonResult4("extName") IsNot Nothing Then
-            varrestituito = jsonResult4("extName")("message").ToString()
-        ElseIf jsonResult4("app_name") IsNot Nothing Then
-            varrestituito = jsonResult4("app_name")("message").ToString()
+        Dim Json As JObject = JObject.Parse(TestoJson)
+        If Json("appName") IsNot Nothing Then
+            varrestituito = Json("appName")("message").ToString()
+        ElseIf Json("name") IsNot Nothing Then
+            varrestituito = Json("name")("message").ToString()
+        ElseIf Json("extName") IsNot Nothing Then
+            varrestituito = Json("extName")("message").ToString()
+        ElseIf Json("app_name") IsNot Nothing Then
+            varrestituito = Json("app_name")("message").ToString()
         Else
             varrestituito = "Cannot Retrieve"
         End If
@@ -191,18 +191,18 @@ Module plugin_scanner
     ''' <summary>
     ''' This uses the same lookup rules as GoogleExtName, with the description keys.
     ''' </summary>
-    Public Function GoogleExtDescription(JsonFolder As String) As String
+    Public Function GoogleExtDescription(TestoJson As String) As String
         Dim varrestituito As String = Nothing
 
-        Dim jsonResult4 As JObject = JObject.Parse(JsonFolder)
-        If jsonResult4("appDesc") IsNot Nothing Then
-            varrestituito = jsonResult4("appDesc")("message").ToString()
-        ElseIf jsonResult4("description") IsNot Nothing Then
-            varrestituito = jsonResult4("description")("message").ToString()
-        ElseIf jsonResult4("extDesc") IsNot Nothing Then
-            varrestituito = jsonResult4("extDesc")("message").ToString()
-        ElseIf jsonResult4("app_description") IsNot Nothing Then
-            varrestituito = jsonResult4("app_description")("message").ToString()
+        Dim Json As JObject = JObject.Parse(TestoJson)
+        If Json("appDesc") IsNot Nothing Then
+            varrestituito = Json("appDesc")("message").ToString()
+        ElseIf Json("description") IsNot Nothing Then
+            varrestituito = Json("description")("message").ToString()
+        ElseIf Json("extDesc") IsNot Nothing Then
+            varrestituito = Json("extDesc")("message").ToString()
+        ElseIf Json("app_description") IsNot Nothing Then
+            varrestituito = Json("app_description")("message").ToString()
         Else
             varrestituito = "Cannot Retrieve"
         End If

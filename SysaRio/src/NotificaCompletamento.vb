@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Messages at the end of a backup or restore job.
 ''' </summary>
-Module progressbar_textvb
+Module NotificaCompletamento
     ''' <summary>
     ''' Tells the user that the job is complete with a popup that closes by itself.
     ''' </summary>
