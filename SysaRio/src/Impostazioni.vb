@@ -87,10 +87,7 @@ Public Class Impostazioni
     ''' the field assignments.
     ''' </summary>
     Private Function OttieniCodiceSoftware(NomeSoftware As String)
-        Dim Result As Integer
-
-        Result = Array.IndexOf(NomCodici, NomeSoftware)
-        Return Result
+        Return Array.IndexOf(NomCodici, NomeSoftware)
     End Function
 
     ''' <summary>
@@ -1215,19 +1212,19 @@ Public Class Impostazioni
         Dim str_Software As String
         Dim col_files As ObjectModel.ReadOnlyCollection(Of String)
 
-        Dim ZalvaraModFolder As String = ""
+        Dim strModuleFolder As String = ""
 
         ' The portable.txt marker switches between the portable and the normal module folder. The
         ' same test is repeated in every method that touches module files, so they must stay
         ' identical. Elsewhere the folder is joined to file names by plain concatenation, so it
         ' has to end with a backslash.
         If My.Computer.FileSystem.FileExists(System.IO.Path.Combine(My.Application.Info.DirectoryPath, "portable.txt")) Then
-            ZalvaraModFolder = var.ZalvaraPortableModFolder
+            strModuleFolder = var.ZalvaraPortableModFolder
         Else
-            ZalvaraModFolder = var.ZalvaraModFolder
+            strModuleFolder = var.ZalvaraModFolder
         End If
 
-        col_files = My.Computer.FileSystem.GetFiles(ZalvaraModFolder, FileIO.SearchOption.SearchAllSubDirectories, "*.mdl")
+        col_files = My.Computer.FileSystem.GetFiles(strModuleFolder, FileIO.SearchOption.SearchAllSubDirectories, "*.mdl")
 
         Dim x As Integer
         For x = 0 To col_files.Count - 1
@@ -1252,7 +1249,7 @@ Public Class Impostazioni
         Next x
 
         'Aggiungiamo un elenco con i moduli disattivati/modificati
-        col_files = My.Computer.FileSystem.GetFiles(ZalvaraModFolder, FileIO.SearchOption.SearchAllSubDirectories, "*.md_")
+        col_files = My.Computer.FileSystem.GetFiles(strModuleFolder, FileIO.SearchOption.SearchAllSubDirectories, "*.md_")
         ' Disabled modules are added after the active ones and left unchecked. A name present as
         ' both .mdl and .md_ appears twice.
         Dim y As Integer
@@ -1271,14 +1268,14 @@ Public Class Impostazioni
     ''' </summary>
     Private Sub SalvataggioModuliPersonali()
         Dim Filename As String
-        Dim ZalvaraModFolder As String = ""
+        Dim strModuleFolder As String = ""
 
         ' Same folder choice as AttivazioneModuliPersonali. The two must agree, or the renames
         ' look in a different folder from the one that was listed.
         If My.Computer.FileSystem.FileExists(System.IO.Path.Combine(My.Application.Info.DirectoryPath, "portable.txt")) Then
-            ZalvaraModFolder = var.ZalvaraPortableModFolder
+            strModuleFolder = var.ZalvaraPortableModFolder
         Else
-            ZalvaraModFolder = var.ZalvaraModFolder
+            strModuleFolder = var.ZalvaraModFolder
         End If
 
         Try ' Aggiungiamo l'estensione mdl/md_ a seconda dello stato nella listbox. Checked=mdl ; Unckecked= md_
@@ -1289,13 +1286,13 @@ Public Class Impostazioni
                         Filename = chklstModuliPersonali.Items(x).ToString & ".mdl"
                         ' When a file with the target extension already exists, the item is
                         ' already in that state and nothing is renamed.
-                        If Not My.Computer.FileSystem.FileExists(ZalvaraModFolder & Filename) Then
-                            My.Computer.FileSystem.RenameFile(ZalvaraModFolder & chklstModuliPersonali.Items(x).ToString & ".md_", Filename)
+                        If Not My.Computer.FileSystem.FileExists(strModuleFolder & Filename) Then
+                            My.Computer.FileSystem.RenameFile(strModuleFolder & chklstModuliPersonali.Items(x).ToString & ".md_", Filename)
                         End If
                     Else
                         Filename = chklstModuliPersonali.Items(x).ToString & ".md_"
-                        If Not My.Computer.FileSystem.FileExists(ZalvaraModFolder & Filename) Then
-                            My.Computer.FileSystem.RenameFile(ZalvaraModFolder & chklstModuliPersonali.Items(x).ToString & ".mdl", Filename)
+                        If Not My.Computer.FileSystem.FileExists(strModuleFolder & Filename) Then
+                            My.Computer.FileSystem.RenameFile(strModuleFolder & chklstModuliPersonali.Items(x).ToString & ".mdl", Filename)
                         End If
                     End If
                 Next
@@ -1356,26 +1353,26 @@ Public Class Impostazioni
     ''' </summary>
     Private Sub btnDeleteModule_Click(sender As Object, e As EventArgs) Handles btnDeleteModule.Click
         If chklstModuliPersonali.SelectedItems.Count > 0 Then
-            Dim ZalvaraModFolder As String = ""
+            Dim strModuleFolder As String = ""
 
             If My.Computer.FileSystem.FileExists(System.IO.Path.Combine(My.Application.Info.DirectoryPath, "portable.txt")) Then
-                ZalvaraModFolder = var.ZalvaraPortableModFolder
+                strModuleFolder = var.ZalvaraPortableModFolder
             Else
-                ZalvaraModFolder = var.ZalvaraModFolder
+                strModuleFolder = var.ZalvaraModFolder
             End If
 
             'cancellazione del modulo attivo
-            If My.Computer.FileSystem.FileExists(ZalvaraModFolder & chklstModuliPersonali.SelectedItems(0).ToString & ".mdl") Then
+            If My.Computer.FileSystem.FileExists(strModuleFolder & chklstModuliPersonali.SelectedItems(0).ToString & ".mdl") Then
                 If MessageBox.Show(varLingua_Delete & " " & chklstModuliPersonali.SelectedItems(0).ToString & "?", varLinguaEliminaModuloPersonale, MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
-                    My.Computer.FileSystem.DeleteFile(ZalvaraModFolder & chklstModuliPersonali.SelectedItems(0).ToString & ".mdl", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
+                    My.Computer.FileSystem.DeleteFile(strModuleFolder & chklstModuliPersonali.SelectedItems(0).ToString & ".mdl", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
                 End If
             Else
                 'cancellazione del modulo disattivato/modificato per errore di sistema
-                If My.Computer.FileSystem.FileExists(ZalvaraModFolder & chklstModuliPersonali.SelectedItems(0).ToString & ".md_") Then
+                If My.Computer.FileSystem.FileExists(strModuleFolder & chklstModuliPersonali.SelectedItems(0).ToString & ".md_") Then
                     ' Reached only when no .mdl file of that name exists. A module stored in both
                     ' forms loses only the .mdl on one click.
                     If MessageBox.Show(varLingua_Delete & " " & chklstModuliPersonali.SelectedItems(0).ToString & "?", varLinguaEliminaModuloPersonale, MessageBoxButtons.YesNo) = Windows.Forms.DialogResult.Yes Then
-                        My.Computer.FileSystem.DeleteFile(ZalvaraModFolder & chklstModuliPersonali.SelectedItems(0).ToString & ".md_", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
+                        My.Computer.FileSystem.DeleteFile(strModuleFolder & chklstModuliPersonali.SelectedItems(0).ToString & ".md_", FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
                     End If
                 End If
             End If
@@ -1390,20 +1387,20 @@ Public Class Impostazioni
     ''' </summary>
     Private Sub btnEditModule_Click(sender As Object, e As EventArgs) Handles btnEditModule.Click
         If chklstModuliPersonali.SelectedItems.Count > 0 Then
-            Dim ZalvaraModFolder As String = ""
+            Dim strModuleFolder As String = ""
 
             If My.Computer.FileSystem.FileExists(System.IO.Path.Combine(My.Application.Info.DirectoryPath, "portable.txt")) Then
-                ZalvaraModFolder = var.ZalvaraPortableModFolder
+                strModuleFolder = var.ZalvaraPortableModFolder
             Else
-                ZalvaraModFolder = var.ZalvaraModFolder
+                strModuleFolder = var.ZalvaraModFolder
             End If
 
             Dim strFile As String = ""
-            If My.Computer.FileSystem.FileExists(ZalvaraModFolder & chklstModuliPersonali.SelectedItems(0).ToString & ".mdl") Then
-                strFile = ZalvaraModFolder & chklstModuliPersonali.SelectedItems(0).ToString & ".mdl"
+            If My.Computer.FileSystem.FileExists(strModuleFolder & chklstModuliPersonali.SelectedItems(0).ToString & ".mdl") Then
+                strFile = strModuleFolder & chklstModuliPersonali.SelectedItems(0).ToString & ".mdl"
             Else
-                If My.Computer.FileSystem.FileExists(ZalvaraModFolder & chklstModuliPersonali.SelectedItems(0).ToString & ".md_") Then
-                    strFile = ZalvaraModFolder & chklstModuliPersonali.SelectedItems(0).ToString & ".md_"
+                If My.Computer.FileSystem.FileExists(strModuleFolder & chklstModuliPersonali.SelectedItems(0).ToString & ".md_") Then
+                    strFile = strModuleFolder & chklstModuliPersonali.SelectedItems(0).ToString & ".md_"
                 End If
             End If
 
