@@ -120,32 +120,32 @@ Partial Module ottimizzazione
         If Ottimizza.listSoftwareOptimization.Items.Count <> 0 Then
             ' Each checked item's ToString is its label, for example "Thumbnails: 3 MB".
             Dim selectedItem = Ottimizza.listSoftwareOptimization.CheckedItems
-            Dim efcr, bookbak, minid, Cache, thh As Boolean
-            efcr = False
-            bookbak = False
-            minid = False
-            Cache = False
-            thh = False
+            Dim cancella_crashreports, cancella_backups, cancella_minidumps, cancella_cache, cancella_thumbnails As Boolean
+            cancella_crashreports = False
+            cancella_backups = False
+            cancella_minidumps = False
+            cancella_cache = False
+            cancella_thumbnails = False
             ' Each label sets at most one flag, taken from the first branch whose text it
             ' contains. The label names from the scan must stay unchanged for this to work.
             For i = 0 To selectedItem.Count - 1
                 If selectedItem(i).ToString.Contains("Bookmark Backups") = True Then
-                    bookbak = True
+                    cancella_backups = True
                 ElseIf selectedItem(i).ToString.Contains("Cache") = True Then
-                    Cache = True
+                    cancella_cache = True
                 ElseIf selectedItem(i).ToString.Contains("Thumbnails") = True Then
-                    thh = True
+                    cancella_thumbnails = True
                 ElseIf selectedItem(i).ToString.Contains("Crash Reports") = True Then
-                    efcr = True
+                    cancella_crashreports = True
                 ElseIf selectedItem(i).ToString.Contains("Mini Dumps") = True Then
-                    minid = True
+                    cancella_minidumps = True
                 End If
             Next
             ' The first exception is shown and ends all remaining categories. The rescan
             ' below still runs.
             Try
                 '----------------------Crash Reports
-                If (efcr = True) AndAlso (TC.CrashReportsSize <> "0 Bytes") Then
+                If (cancella_crashreports = True) AndAlso (TC.CrashReportsSize <> "0 Bytes") Then
                     ' Files in every subfolder go first, then the top-level subfolders. The crash
                     ' reports folder itself stays.
                     For Each foundFile As String In My.Computer.FileSystem.GetFiles(TC.CrashReportsFolder, FileIO.SearchOption.SearchAllSubDirectories, "*.*")
@@ -156,7 +156,7 @@ Partial Module ottimizzazione
                     Next
                 End If
                 '----------------------Bookmark Backups
-                If (bookbak = True) AndAlso (TC.BookmarkbackupsSize <> "0 Bytes") Then
+                If (cancella_backups = True) AndAlso (TC.BookmarkbackupsSize <> "0 Bytes") Then
                     ' Only files are deleted here. Subfolders under the bookmark backups folder
                     ' remain, though they are left empty.
                     For Each foundFile As String In My.Computer.FileSystem.GetFiles(TC.BookmarkbackupsFolder, FileIO.SearchOption.SearchAllSubDirectories, "*.*")
@@ -164,14 +164,14 @@ Partial Module ottimizzazione
                     Next
                 End If
                 '----------------------Mini Dumps
-                If (minid = True) AndAlso (TC.MiniDumpsSize <> "0 Bytes") Then
+                If (cancella_minidumps = True) AndAlso (TC.MiniDumpsSize <> "0 Bytes") Then
                     ' Only files are deleted. Any minidump subfolders remain, left empty.
                     For Each foundFile As String In My.Computer.FileSystem.GetFiles(TC.MiniDumpsFolder, FileIO.SearchOption.SearchAllSubDirectories, "*.*")
                         My.Computer.FileSystem.DeleteFile(foundFile, UIOption.OnlyErrorDialogs, RecycleOption.DeletePermanently)
                     Next
                 End If
                 '----------------------Cache
-                If (Cache = True) AndAlso (TC.CacheFolderSize <> "0 Bytes") Then
+                If (cancella_cache = True) AndAlso (TC.CacheFolderSize <> "0 Bytes") Then
                     For Each foundFile As String In My.Computer.FileSystem.GetFiles(TC.CacheFolder, FileIO.SearchOption.SearchAllSubDirectories, "*.*")
                         My.Computer.FileSystem.DeleteFile(foundFile, UIOption.OnlyErrorDialogs, RecycleOption.DeletePermanently)
                     Next
@@ -180,7 +180,7 @@ Partial Module ottimizzazione
                     Next
                 End If
                 '----------------------Thumbnails
-                If (thh = True) AndAlso (TC.ThumbnailFolderSize <> "0 Bytes") Then
+                If (cancella_thumbnails = True) AndAlso (TC.ThumbnailFolderSize <> "0 Bytes") Then
                     ' Only files are deleted. Thumbnail subfolders remain, left empty.
                     For Each foundFile As String In My.Computer.FileSystem.GetFiles(TC.ThumbnailFolder, FileIO.SearchOption.SearchAllSubDirectories, "*.*")
                         My.Computer.FileSystem.DeleteFile(foundFile, UIOption.OnlyErrorDialogs, RecycleOption.DeletePermanently)
@@ -228,28 +228,28 @@ Partial Module ottimizzazione
         TC = ottimizzazione.FloorPOptimization(My.Settings.FloorP_path)
         If Ottimizza.listSoftwareOptimization.Items.Count <> 0 Then
             Dim selectedItem = Ottimizza.listSoftwareOptimization.CheckedItems
-            Dim efcr, bookbak, minid, Cache, thh As Boolean
-            efcr = False
-            bookbak = False
-            minid = False
-            Cache = False
-            thh = False
+            Dim cancella_crashreports, cancella_backups, cancella_minidumps, cancella_cache, cancella_thumbnails As Boolean
+            cancella_crashreports = False
+            cancella_backups = False
+            cancella_minidumps = False
+            cancella_cache = False
+            cancella_thumbnails = False
             For i = 0 To selectedItem.Count - 1
                 If selectedItem(i).ToString.Contains("Bookmark Backups") = True Then
-                    bookbak = True
+                    cancella_backups = True
                 ElseIf selectedItem(i).ToString.Contains("Cache") = True Then
-                    Cache = True
+                    cancella_cache = True
                 ElseIf selectedItem(i).ToString.Contains("Thumbnails") = True Then
-                    thh = True
+                    cancella_thumbnails = True
                 ElseIf selectedItem(i).ToString.Contains("Crash Reports") = True Then
-                    efcr = True
+                    cancella_crashreports = True
                 ElseIf selectedItem(i).ToString.Contains("Mini Dumps") = True Then
-                    minid = True
+                    cancella_minidumps = True
                 End If
             Next
             Try
                 '----------------------Crash Reports
-                If (efcr = True) AndAlso (TC.CrashReportsSize <> "0 Bytes") Then
+                If (cancella_crashreports = True) AndAlso (TC.CrashReportsSize <> "0 Bytes") Then
                     For Each foundFile As String In My.Computer.FileSystem.GetFiles(TC.CrashReportsFolder, FileIO.SearchOption.SearchAllSubDirectories, "*.*")
                         My.Computer.FileSystem.DeleteFile(foundFile, UIOption.OnlyErrorDialogs, RecycleOption.DeletePermanently)
                     Next
@@ -258,19 +258,19 @@ Partial Module ottimizzazione
                     Next
                 End If
                 '----------------------Bookmark Backups
-                If (bookbak = True) AndAlso (TC.BookmarkbackupsSize <> "0 Bytes") Then
+                If (cancella_backups = True) AndAlso (TC.BookmarkbackupsSize <> "0 Bytes") Then
                     For Each foundFile As String In My.Computer.FileSystem.GetFiles(TC.BookmarkbackupsFolder, FileIO.SearchOption.SearchAllSubDirectories, "*.*")
                         My.Computer.FileSystem.DeleteFile(foundFile, UIOption.OnlyErrorDialogs, RecycleOption.DeletePermanently)
                     Next
                 End If
                 '----------------------Mini Dumps
-                If (minid = True) AndAlso (TC.MiniDumpsSize <> "0 Bytes") Then
+                If (cancella_minidumps = True) AndAlso (TC.MiniDumpsSize <> "0 Bytes") Then
                     For Each foundFile As String In My.Computer.FileSystem.GetFiles(TC.MiniDumpsFolder, FileIO.SearchOption.SearchAllSubDirectories, "*.*")
                         My.Computer.FileSystem.DeleteFile(foundFile, UIOption.OnlyErrorDialogs, RecycleOption.DeletePermanently)
                     Next
                 End If
                 '----------------------Cache
-                If (Cache = True) AndAlso (TC.CacheFolderSize <> "0 Bytes") Then
+                If (cancella_cache = True) AndAlso (TC.CacheFolderSize <> "0 Bytes") Then
                     For Each foundFile As String In My.Computer.FileSystem.GetFiles(TC.CacheFolder, FileIO.SearchOption.SearchAllSubDirectories, "*.*")
                         My.Computer.FileSystem.DeleteFile(foundFile, UIOption.OnlyErrorDialogs, RecycleOption.DeletePermanently)
                     Next
@@ -279,7 +279,7 @@ Partial Module ottimizzazione
                     Next
                 End If
                 '----------------------Thumbnails
-                If (thh = True) AndAlso (TC.ThumbnailFolderSize <> "0 Bytes") Then
+                If (cancella_thumbnails = True) AndAlso (TC.ThumbnailFolderSize <> "0 Bytes") Then
                     For Each foundFile As String In My.Computer.FileSystem.GetFiles(TC.ThumbnailFolder, FileIO.SearchOption.SearchAllSubDirectories, "*.*")
                         My.Computer.FileSystem.DeleteFile(foundFile, UIOption.OnlyErrorDialogs, RecycleOption.DeletePermanently)
                     Next
