@@ -33,44 +33,32 @@ Partial Module ottimizzazione
                 ' has fewer than three items, GetItemChecked throws, and the Catch below shows
                 ' the error.
                 If Ottimizza.listSoftwareOptimization.GetItemChecked(0) Then
-                    Dim sf As String
                     ' Files are removed from the whole tree first. Then each top-level subfolder
                     ' goes with whatever is left, and CacheFolder itself is kept.
-                    For Each sf_foreach As String In My.Computer.FileSystem.GetFiles(outputOttimizzazione.CacheFolder, FileIO.SearchOption.SearchAllSubDirectories, "*.*")
-                        sf = sf_foreach
+                    For Each sf As String In My.Computer.FileSystem.GetFiles(outputOttimizzazione.CacheFolder, FileIO.SearchOption.SearchAllSubDirectories, "*.*")
                         ' DeletePermanently bypasses the Recycle Bin, so the files cannot be
                         ' restored from it. OnlyErrorDialogs lets a failing file show an error
                         ' dialog in the middle of the loop.
                         My.Computer.FileSystem.DeleteFile(sf, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
                     Next
-                    Dim sd As String
-                    For Each sd_foreach As String In My.Computer.FileSystem.GetDirectories(outputOttimizzazione.CacheFolder, FileIO.SearchOption.SearchTopLevelOnly)
-                        sd = sd_foreach
+                    For Each sd As String In My.Computer.FileSystem.GetDirectories(outputOttimizzazione.CacheFolder, FileIO.SearchOption.SearchTopLevelOnly)
                         My.Computer.FileSystem.DeleteDirectory(sd, FileIO.DeleteDirectoryOption.DeleteAllContents)
                     Next
                 End If
 
                 If Ottimizza.listSoftwareOptimization.GetItemChecked(1) Then
-                    Dim sf As String
-                    For Each sf_foreach As String In My.Computer.FileSystem.GetFiles(outputOttimizzazione.ApplicationCacheFolder, FileIO.SearchOption.SearchAllSubDirectories, "*.*")
-                        sf = sf_foreach
+                    For Each sf As String In My.Computer.FileSystem.GetFiles(outputOttimizzazione.ApplicationCacheFolder, FileIO.SearchOption.SearchAllSubDirectories, "*.*")
                         My.Computer.FileSystem.DeleteFile(sf, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
                     Next
-                    Dim sd As String
-                    For Each sd_foreach As String In My.Computer.FileSystem.GetDirectories(outputOttimizzazione.ApplicationCacheFolder, FileIO.SearchOption.SearchTopLevelOnly)
-                        sd = sd_foreach
+                    For Each sd As String In My.Computer.FileSystem.GetDirectories(outputOttimizzazione.ApplicationCacheFolder, FileIO.SearchOption.SearchTopLevelOnly)
                         My.Computer.FileSystem.DeleteDirectory(sd, FileIO.DeleteDirectoryOption.DeleteAllContents)
                     Next
                 End If
                 If Ottimizza.listSoftwareOptimization.GetItemChecked(2) Then
-                    Dim sf As String
-                    For Each sf_foreach As String In My.Computer.FileSystem.GetFiles(outputOttimizzazione.MediaCacheFolder, FileIO.SearchOption.SearchAllSubDirectories, "*.*")
-                        sf = sf_foreach
+                    For Each sf As String In My.Computer.FileSystem.GetFiles(outputOttimizzazione.MediaCacheFolder, FileIO.SearchOption.SearchAllSubDirectories, "*.*")
                         My.Computer.FileSystem.DeleteFile(sf, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
                     Next
-                    Dim sd As String
-                    For Each sd_foreach As String In My.Computer.FileSystem.GetDirectories(outputOttimizzazione.MediaCacheFolder, FileIO.SearchOption.SearchTopLevelOnly)
-                        sd = sd_foreach
+                    For Each sd As String In My.Computer.FileSystem.GetDirectories(outputOttimizzazione.MediaCacheFolder, FileIO.SearchOption.SearchTopLevelOnly)
                         My.Computer.FileSystem.DeleteDirectory(sd, FileIO.DeleteDirectoryOption.DeleteAllContents)
                     Next
                 End If
@@ -108,39 +96,27 @@ Partial Module ottimizzazione
                 ' Cache, 2 Media Cache. Reordering or inserting an Add there changes which folder
                 ' gets deleted here.
                 If Ottimizza.listSoftwareOptimization.GetItemChecked(0) Then
-                    Dim sf As String
-                    For Each sf_foreach As String In My.Computer.FileSystem.GetFiles(outputOttimizzazione.CacheFolder, FileIO.SearchOption.SearchAllSubDirectories, "*.*")
-                        sf = sf_foreach
+                    For Each sf As String In My.Computer.FileSystem.GetFiles(outputOttimizzazione.CacheFolder, FileIO.SearchOption.SearchAllSubDirectories, "*.*")
                         My.Computer.FileSystem.DeleteFile(sf, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
                     Next
-                    Dim sd As String
-                    For Each sd_foreach As String In My.Computer.FileSystem.GetDirectories(outputOttimizzazione.CacheFolder, FileIO.SearchOption.SearchTopLevelOnly)
-                        sd = sd_foreach
+                    For Each sd As String In My.Computer.FileSystem.GetDirectories(outputOttimizzazione.CacheFolder, FileIO.SearchOption.SearchTopLevelOnly)
                         My.Computer.FileSystem.DeleteDirectory(sd, FileIO.DeleteDirectoryOption.DeleteAllContents)
                     Next
                 End If
 
                 If Ottimizza.listSoftwareOptimization.GetItemChecked(1) Then
-                    Dim sf As String
-                    For Each sf_foreach As String In My.Computer.FileSystem.GetFiles(outputOttimizzazione.ApplicationCacheFolder, FileIO.SearchOption.SearchAllSubDirectories, "*.*")
-                        sf = sf_foreach
+                    For Each sf As String In My.Computer.FileSystem.GetFiles(outputOttimizzazione.ApplicationCacheFolder, FileIO.SearchOption.SearchAllSubDirectories, "*.*")
                         My.Computer.FileSystem.DeleteFile(sf, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
                     Next
-                    Dim sd As String
-                    For Each sd_foreach As String In My.Computer.FileSystem.GetDirectories(outputOttimizzazione.ApplicationCacheFolder, FileIO.SearchOption.SearchTopLevelOnly)
-                        sd = sd_foreach
+                    For Each sd As String In My.Computer.FileSystem.GetDirectories(outputOttimizzazione.ApplicationCacheFolder, FileIO.SearchOption.SearchTopLevelOnly)
                         My.Computer.FileSystem.DeleteDirectory(sd, FileIO.DeleteDirectoryOption.DeleteAllContents)
                     Next
                 End If
                 If Ottimizza.listSoftwareOptimization.GetItemChecked(2) Then
-                    Dim sf As String
-                    For Each sf_foreach As String In My.Computer.FileSystem.GetFiles(outputOttimizzazione.MediaCacheFolder, FileIO.SearchOption.SearchAllSubDirectories, "*.*")
-                        sf = sf_foreach
+                    For Each sf As String In My.Computer.FileSystem.GetFiles(outputOttimizzazione.MediaCacheFolder, FileIO.SearchOption.SearchAllSubDirectories, "*.*")
                         My.Computer.FileSystem.DeleteFile(sf, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
                     Next
-                    Dim sd As String
-                    For Each sd_foreach As String In My.Computer.FileSystem.GetDirectories(outputOttimizzazione.MediaCacheFolder, FileIO.SearchOption.SearchTopLevelOnly)
-                        sd = sd_foreach
+                    For Each sd As String In My.Computer.FileSystem.GetDirectories(outputOttimizzazione.MediaCacheFolder, FileIO.SearchOption.SearchTopLevelOnly)
                         My.Computer.FileSystem.DeleteDirectory(sd, FileIO.DeleteDirectoryOption.DeleteAllContents)
                     Next
                 End If
@@ -209,16 +185,12 @@ Partial Module ottimizzazione
                     ' skipped. The test needs the size text to be exactly "0 Bytes"; any other
                     ' spelling of an empty size goes on to the deletion.
                     If outputOttimizzazione.CrashReportsSize <> "0 Bytes" Then
-                        Dim sf As String
                         ' Files go first across all subfolders, then each top-level subfolder with
                         ' its contents. CrashReportsFolder itself stays.
-                        For Each sf_foreach As String In My.Computer.FileSystem.GetFiles(outputOttimizzazione.CrashReportsFolder, FileIO.SearchOption.SearchAllSubDirectories, "*.*")
-                            sf = sf_foreach
+                        For Each sf As String In My.Computer.FileSystem.GetFiles(outputOttimizzazione.CrashReportsFolder, FileIO.SearchOption.SearchAllSubDirectories, "*.*")
                             My.Computer.FileSystem.DeleteFile(sf, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
                         Next
-                        Dim sd As String
-                        For Each sd_foreach As String In My.Computer.FileSystem.GetDirectories(outputOttimizzazione.CrashReportsFolder, FileIO.SearchOption.SearchTopLevelOnly)
-                            sd = sd_foreach
+                        For Each sd As String In My.Computer.FileSystem.GetDirectories(outputOttimizzazione.CrashReportsFolder, FileIO.SearchOption.SearchTopLevelOnly)
                             My.Computer.FileSystem.DeleteDirectory(sd, FileIO.DeleteDirectoryOption.DeleteAllContents)
                         Next
                     End If
@@ -227,11 +199,9 @@ Partial Module ottimizzazione
 
                 If hasTelemetry Then
                     If outputOttimizzazione.TelemetryFolderSize <> "0 Bytes" Then
-                        Dim sf As String
                         ' Only files are deleted here, so the subfolders of TelemetryFolder
                         ' remain, empty.
-                        For Each sf_foreach As String In My.Computer.FileSystem.GetFiles(outputOttimizzazione.TelemetryFolder, FileIO.SearchOption.SearchAllSubDirectories, "*.*")
-                            sf = sf_foreach
+                        For Each sf As String In My.Computer.FileSystem.GetFiles(outputOttimizzazione.TelemetryFolder, FileIO.SearchOption.SearchAllSubDirectories, "*.*")
                             My.Computer.FileSystem.DeleteFile(sf, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
                         Next
                     End If
@@ -240,11 +210,9 @@ Partial Module ottimizzazione
 
                 If hasMiniDumps Then
                     If outputOttimizzazione.MiniDumpsSize <> "0 Bytes" Then
-                        Dim sf As String
                         ' Only files are deleted, so any subfolders of MiniDumpsFolder stay in
                         ' place.
-                        For Each sf_foreach As String In My.Computer.FileSystem.GetFiles(outputOttimizzazione.MiniDumpsFolder, FileIO.SearchOption.SearchAllSubDirectories, "*.*")
-                            sf = sf_foreach
+                        For Each sf As String In My.Computer.FileSystem.GetFiles(outputOttimizzazione.MiniDumpsFolder, FileIO.SearchOption.SearchAllSubDirectories, "*.*")
                             My.Computer.FileSystem.DeleteFile(sf, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
                         Next
 
@@ -255,14 +223,10 @@ Partial Module ottimizzazione
 
                 If hasCache Then
                     If outputOttimizzazione.CacheFolderSize <> "0 Bytes" Then
-                        Dim sf As String
-                        For Each sf_foreach As String In My.Computer.FileSystem.GetFiles(outputOttimizzazione.CacheFolder, FileIO.SearchOption.SearchAllSubDirectories, "*.*")
-                            sf = sf_foreach
+                        For Each sf As String In My.Computer.FileSystem.GetFiles(outputOttimizzazione.CacheFolder, FileIO.SearchOption.SearchAllSubDirectories, "*.*")
                             My.Computer.FileSystem.DeleteFile(sf, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
                         Next
-                        Dim sd As String
-                        For Each sd_foreach As String In My.Computer.FileSystem.GetDirectories(outputOttimizzazione.CacheFolder, FileIO.SearchOption.SearchTopLevelOnly)
-                            sd = sd_foreach
+                        For Each sd As String In My.Computer.FileSystem.GetDirectories(outputOttimizzazione.CacheFolder, FileIO.SearchOption.SearchTopLevelOnly)
                             My.Computer.FileSystem.DeleteDirectory(sd, FileIO.DeleteDirectoryOption.DeleteAllContents)
                         Next
                     End If
@@ -337,14 +301,10 @@ Partial Module ottimizzazione
                     ' The size comes from the fresh LibreWolfOptimization call above, not from the
                     ' list. Only the exact text "0 Bytes" skips the deletion.
                     If outputOttimizzazione.CrashReportsSize <> "0 Bytes" Then
-                        Dim sf As String
-                        For Each sf_foreach As String In My.Computer.FileSystem.GetFiles(outputOttimizzazione.CrashReportsFolder, FileIO.SearchOption.SearchAllSubDirectories, "*.*")
-                            sf = sf_foreach
+                        For Each sf As String In My.Computer.FileSystem.GetFiles(outputOttimizzazione.CrashReportsFolder, FileIO.SearchOption.SearchAllSubDirectories, "*.*")
                             My.Computer.FileSystem.DeleteFile(sf, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
                         Next
-                        Dim sd As String
-                        For Each sd_foreach As String In My.Computer.FileSystem.GetDirectories(outputOttimizzazione.CrashReportsFolder, FileIO.SearchOption.SearchTopLevelOnly)
-                            sd = sd_foreach
+                        For Each sd As String In My.Computer.FileSystem.GetDirectories(outputOttimizzazione.CrashReportsFolder, FileIO.SearchOption.SearchTopLevelOnly)
                             My.Computer.FileSystem.DeleteDirectory(sd, FileIO.DeleteDirectoryOption.DeleteAllContents)
                         Next
                     End If
@@ -353,11 +313,9 @@ Partial Module ottimizzazione
 
                 If hasBookmarkBackups Then
                     If outputOttimizzazione.BookmarkbackupsSize <> "0 Bytes" Then
-                        Dim sf As String
                         ' Only files are deleted, so any subfolders of BookmarkbackupsFolder stay
                         ' in place.
-                        For Each sf_foreach As String In My.Computer.FileSystem.GetFiles(outputOttimizzazione.BookmarkbackupsFolder, FileIO.SearchOption.SearchAllSubDirectories, "*.*")
-                            sf = sf_foreach
+                        For Each sf As String In My.Computer.FileSystem.GetFiles(outputOttimizzazione.BookmarkbackupsFolder, FileIO.SearchOption.SearchAllSubDirectories, "*.*")
                             My.Computer.FileSystem.DeleteFile(sf, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
                         Next
                     End If
@@ -366,9 +324,7 @@ Partial Module ottimizzazione
 
                 If hasMiniDumps Then
                     If outputOttimizzazione.MiniDumpsSize <> "0 Bytes" Then
-                        Dim sf As String
-                        For Each sf_foreach As String In My.Computer.FileSystem.GetFiles(outputOttimizzazione.MiniDumpsFolder, FileIO.SearchOption.SearchAllSubDirectories, "*.*")
-                            sf = sf_foreach
+                        For Each sf As String In My.Computer.FileSystem.GetFiles(outputOttimizzazione.MiniDumpsFolder, FileIO.SearchOption.SearchAllSubDirectories, "*.*")
                             My.Computer.FileSystem.DeleteFile(sf, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
                         Next
 
@@ -379,14 +335,10 @@ Partial Module ottimizzazione
 
                 If hasCache Then
                     If outputOttimizzazione.CacheFolderSize <> "0 Bytes" Then
-                        Dim sf As String
-                        For Each sf_foreach As String In My.Computer.FileSystem.GetFiles(outputOttimizzazione.CacheFolder, FileIO.SearchOption.SearchAllSubDirectories, "*.*")
-                            sf = sf_foreach
+                        For Each sf As String In My.Computer.FileSystem.GetFiles(outputOttimizzazione.CacheFolder, FileIO.SearchOption.SearchAllSubDirectories, "*.*")
                             My.Computer.FileSystem.DeleteFile(sf, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
                         Next
-                        Dim sd As String
-                        For Each sd_foreach As String In My.Computer.FileSystem.GetDirectories(outputOttimizzazione.CacheFolder, FileIO.SearchOption.SearchTopLevelOnly)
-                            sd = sd_foreach
+                        For Each sd As String In My.Computer.FileSystem.GetDirectories(outputOttimizzazione.CacheFolder, FileIO.SearchOption.SearchTopLevelOnly)
                             My.Computer.FileSystem.DeleteDirectory(sd, FileIO.DeleteDirectoryOption.DeleteAllContents)
                         Next
                     End If
@@ -395,11 +347,9 @@ Partial Module ottimizzazione
 
                 If hasThumbnails Then
                     If outputOttimizzazione.ThumbnailFolderSize <> "0 Bytes" Then
-                        Dim sf As String
                         ' Only files are deleted, so any subfolders of ThumbnailFolder stay in
                         ' place.
-                        For Each sf_foreach As String In My.Computer.FileSystem.GetFiles(outputOttimizzazione.ThumbnailFolder, FileIO.SearchOption.SearchAllSubDirectories, "*.*")
-                            sf = sf_foreach
+                        For Each sf As String In My.Computer.FileSystem.GetFiles(outputOttimizzazione.ThumbnailFolder, FileIO.SearchOption.SearchAllSubDirectories, "*.*")
                             My.Computer.FileSystem.DeleteFile(sf, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
                         Next
                     End If
