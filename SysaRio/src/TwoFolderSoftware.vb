@@ -154,8 +154,8 @@ Module TwoFolderSoftware
                 ' The archive is refused only when its comment differs from software_name and is
                 ' neither empty nor "PROVA COMMENTO"; an archive made from a folder with no files
                 ' has an empty comment and passes.
-                If (backupZip.ZipFileComment.ToString() <> software_name AndAlso (backupZip.ZipFileComment.ToString() <> "" And backupZip.ZipFileComment.ToString() <> "PROVA COMMENTO")) Then
-                    MessageBox.Show(String.Format(varLingua_SoftwareErrato, software_name, backupZip.ZipFileComment.ToString()))
+                If (backupZip.ZipFileComment <> software_name AndAlso (backupZip.ZipFileComment <> "" And backupZip.ZipFileComment <> "PROVA COMMENTO")) Then
+                    MessageBox.Show(String.Format(varLingua_SoftwareErrato, software_name, backupZip.ZipFileComment))
                 Else
                     worker.ReportProgress(20) 'Report progress to the UI
                     For Each entry As ZipEntry In backupZip
@@ -195,8 +195,8 @@ Module TwoFolderSoftware
                         'If Encrypted 
                         zipFileLocal.Password = ""
                     End If
-                    If (zipFileLocal.ZipFileComment.ToString() <> software_name AndAlso (zipFileLocal.ZipFileComment.ToString() <> "" And zipFileLocal.ZipFileComment.ToString() <> "PROVA COMMENTO")) Then
-                        MessageBox.Show(String.Format(varLingua_SoftwareErrato, software_name, zipFileLocal.ZipFileComment.ToString()))
+                    If (zipFileLocal.ZipFileComment <> software_name AndAlso (zipFileLocal.ZipFileComment <> "" And zipFileLocal.ZipFileComment <> "PROVA COMMENTO")) Then
+                        MessageBox.Show(String.Format(varLingua_SoftwareErrato, software_name, zipFileLocal.ZipFileComment))
                     Else
                         For Each entry As ZipEntry In zipFileLocal
                             If entry.IsFile Then
@@ -231,8 +231,8 @@ Module TwoFolderSoftware
                             'If Encrypted 
                             zipFileRoaming.Password = ""
                         End If
-                        If (zipFileRoaming.ZipFileComment.ToString() <> software_name AndAlso (zipFileRoaming.ZipFileComment.ToString() <> "" And zipFileRoaming.ZipFileComment.ToString() <> "PROVA COMMENTO")) Then
-                            MessageBox.Show(String.Format(varLingua_SoftwareErrato, software_name, zipFileRoaming.ZipFileComment.ToString()))
+                        If (zipFileRoaming.ZipFileComment <> software_name AndAlso (zipFileRoaming.ZipFileComment <> "" And zipFileRoaming.ZipFileComment <> "PROVA COMMENTO")) Then
+                            MessageBox.Show(String.Format(varLingua_SoftwareErrato, software_name, zipFileRoaming.ZipFileComment))
                         Else
                             For Each entry As ZipEntry In zipFileRoaming
                                 If entry.IsFile Then

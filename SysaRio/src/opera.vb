@@ -31,14 +31,12 @@ Module opera
     'procedura di intro7zip'
 #Region "Introduzione al backup dai sette zip"
     Public Sub Intro7Zip_Opera(ByVal SoftwareName As String, ByVal Filename As String, ByVal SoftwareFolder As String)
-        Dim varSoftware As String = ""
-        varSoftware = SoftwareName
         ' This local shadows the module field, so the module's final_mail_folder is never set.
         Dim final_mail_folder As String = mail_folder
 
         ' The suggested name is the software name followed by a date formatted with the DateFormat
         ' setting.
-        Backup_Restore.SaveFileDialog1.FileName = varSoftware & CreaDataSalvataggio(My.Settings.DateFormat)
+        Backup_Restore.SaveFileDialog1.FileName = SoftwareName & CreaDataSalvataggio(My.Settings.DateFormat)
 
         'processo di controllo se il processo è avviato'
         Dim Processi As System.Diagnostics.Process() = Process.GetProcesses()
@@ -48,9 +46,9 @@ Module opera
             If UCase(Processi(i).ProcessName) = UCase(Filename) Then
 
                 If Backup_Restore.radio_backup.Checked = True Then
-                    MessageBox.Show(var_lingua_errore3 & " " & varSoftware & " " & var_lingua_errore4)
+                    MessageBox.Show(var_lingua_errore3 & " " & SoftwareName & " " & var_lingua_errore4)
                 Else
-                    MessageBox.Show(var_lingua_errore6 & " " & varSoftware & " " & var_lingua_errore4)
+                    MessageBox.Show(var_lingua_errore6 & " " & SoftwareName & " " & var_lingua_errore4)
                 End If
                 ' The interface is restored here because this early exit skips the Finally blocks
                 ' of the worker routines.
@@ -231,7 +229,7 @@ Module opera
 
     'Estrazione'
 #Region "Effettua Restore"
-    Public Sub Estrai7Zip_Opera(ByVal DestinationFile As String, ByVal SourceFolder As String, ByVal DestinationFile2 As String)
+    Public Sub Estrai7Zip_Opera(ByVal DestinationFile As String, ByVal SourceFolder As String, ByVal SoftwareFolder2 As String)
         Dim DirectoryTemp = System.Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\Zalvara\Backup & Restore\"
         Dim DirectoryTemp_Archive = System.Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\Zalvara\Backup & Restore\opera_browser.7z"
         Dim DirectoryMailTemp_Archive = System.Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\Zalvara\Backup & Restore\opera_mail.7z"
@@ -280,7 +278,7 @@ Module opera
 
             Extracting_Mail.StartInfo.UseShellExecute = False
             Extracting_Mail.StartInfo.FileName = My.Application.Info.DirectoryPath & "\7zip\7za.exe"
-            Extracting_Mail.StartInfo.Arguments = "x " & Chr(34) & DirectoryMailTemp_Archive & Chr(34) & " -o" & Chr(34) & DestinationFile2 & Chr(34) & " -y"
+            Extracting_Mail.StartInfo.Arguments = "x " & Chr(34) & DirectoryMailTemp_Archive & Chr(34) & " -o" & Chr(34) & SoftwareFolder2 & Chr(34) & " -y"
             Extracting_Mail.Start()
 
             While Not Extracting_Mail.HasExited

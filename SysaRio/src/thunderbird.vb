@@ -13,12 +13,9 @@ Module thunderbird
     ''' for a file and runs the archiver according to the backup/restore radio choice.
     ''' </summary>
     Public Sub Intro7Zip_Thunderbird(ByVal SoftwareName As String, ByVal Filename As String, ByVal SoftwareFolder As String, ByVal SoftwareFolder2 As String)
-        Dim varSoftware As String = ""
-
-        varSoftware = SoftwareName
         ' The suggested archive name is the software name followed by a date string built from the
         ' DateFormat setting.
-        Backup_Restore.SaveFileDialog1.FileName = varSoftware & CreaDataSalvataggio(My.Settings.DateFormat)
+        Backup_Restore.SaveFileDialog1.FileName = SoftwareName & CreaDataSalvataggio(My.Settings.DateFormat)
         'Stop if the .exe file is already running
         Dim mProcess As Process() = Process.GetProcessesByName(Filename)
         Dim intX As Integer
@@ -27,9 +24,9 @@ Module thunderbird
             ' comparison ignores case.
             If UCase(mProcess(intX).ProcessName) = UCase(Filename) Then
                 If Backup_Restore.radio_backup.Checked Then
-                    MessageBox.Show(var_lingua_errore3 & " " & varSoftware & " " & var_lingua_errore4)
+                    MessageBox.Show(var_lingua_errore3 & " " & SoftwareName & " " & var_lingua_errore4)
                 Else
-                    MessageBox.Show(var_lingua_errore6 & " " & varSoftware & " " & var_lingua_errore4)
+                    MessageBox.Show(var_lingua_errore6 & " " & SoftwareName & " " & var_lingua_errore4)
                 End If
                 Backup_Restore.MostraInterfaccia()
                 Exit Sub
