@@ -7,22 +7,22 @@ Public Class AddSoftwareInfo
         If lingua = "ita" Then
 
             ' An absolute local path yields a file URI the browser can load.
-            Dim changelog As Uri = New Uri(My.Application.Info.DirectoryPath + "\Help\help-ita.html")
-            WebBrowser1.Navigate(changelog)
+            Dim PaginaAiuto As Uri = New Uri(My.Application.Info.DirectoryPath + "\Help\help-ita.html")
+            WebBrowser1.Navigate(PaginaAiuto)
 
         Else
             If lingua = "ptbr" Then
-                Dim changelog As Uri = New Uri(My.Application.Info.DirectoryPath + "\Help\help-ptbr.html")
-                WebBrowser1.Navigate(changelog)
+                Dim PaginaAiuto As Uri = New Uri(My.Application.Info.DirectoryPath + "\Help\help-ptbr.html")
+                WebBrowser1.Navigate(PaginaAiuto)
             Else
                 If lingua = "kor" Then
-                    Dim changelog As Uri = New Uri(My.Application.Info.DirectoryPath + "\Help\help-kor.html")
-                    WebBrowser1.Navigate(changelog)
+                    Dim PaginaAiuto As Uri = New Uri(My.Application.Info.DirectoryPath + "\Help\help-kor.html")
+                    WebBrowser1.Navigate(PaginaAiuto)
                 Else
                     ' Any other value, including an empty or unknown code, falls back to the
                     ' English page.
-                    Dim changelog As Uri = New Uri(My.Application.Info.DirectoryPath + "\Help\help-eng.html")
-                    WebBrowser1.Navigate(changelog)
+                    Dim PaginaAiuto As Uri = New Uri(My.Application.Info.DirectoryPath + "\Help\help-eng.html")
+                    WebBrowser1.Navigate(PaginaAiuto)
                 End If
 
             End If

@@ -18,12 +18,12 @@ Namespace Global.migration
         ''' Returns "HBR_FILENOTEXISTS" for a missing file, "HBR_ERROR" when the file is not a zip
         ''' archive, else the archive comment (empty when there is none).
         ''' </summary>
-        Public Function LeggiCommentoBackup(ByVal File As String) As String
-            If Not IO.File.Exists(File) Then
+        Public Function LeggiCommentoBackup(ByVal Backup As String) As String
+            If Not IO.File.Exists(Backup) Then
                 Return "HBR_FILENOTEXISTS"
             End If
             Try
-                Using Archivio As New ZipFile(File)
+                Using Archivio As New ZipFile(Backup)
                     Return Archivio.ZipFileComment
                 End Using
             Catch ex As Exception
