@@ -33,10 +33,9 @@ Partial Module ottimizzazione
         ' labels and sizes. The lookup runs before the empty-list check, so it happens even when
         ' nothing will be deleted.
         valori = Ottimizzazione.UngoogledChromiumOptimization(My.Settings.UngoogledChromium_path)
-        ' Nothing converts to 0 for an Integer, so this only checks that the list is not empty.
-        ' GetItemChecked(0) to (2) then expect the three items in the order
-        ' ScansionaUngoogledChromium adds them.
-        If Ottimizza.listSoftwareOptimization.Items.Count <> Nothing Then
+        ' GetItemChecked(0) to (2) expect the three items in the order ScansionaUngoogledChromium
+        ' adds them.
+        If Ottimizza.listSoftwareOptimization.Items.Count <> 0 Then
             ' Any exception from a lookup or a deletion skips the rest of this block, including
             ' the later folders, and its message is shown. The rescan after End Try still runs, so
             ' the sizes shown reflect whatever was actually removed.
@@ -126,7 +125,7 @@ Partial Module ottimizzazione
         valori = Ottimizzazione.NortonPrivateBrowserOptimization(My.Settings.NortonPrivateBrowser_path)
         ' This relies on the three items from ScansionaNortonPrivateBrowser being present in their
         ' original order.
-        If Ottimizza.listSoftwareOptimization.Items.Count <> Nothing Then
+        If Ottimizza.listSoftwareOptimization.Items.Count <> 0 Then
             Try
 
                 If Ottimizza.listSoftwareOptimization.GetItemChecked(0) Then
@@ -191,7 +190,7 @@ Partial Module ottimizzazione
     Public Sub OttimizzaCatsxp()
         Dim valori As New optimization.GoogleChromeClass
         valori = Ottimizzazione.CatsxpOptimization(My.Settings.Catsxp_path)
-        If Ottimizza.listSoftwareOptimization.Items.Count <> Nothing Then
+        If Ottimizza.listSoftwareOptimization.Items.Count <> 0 Then
             Try
 
                 If Ottimizza.listSoftwareOptimization.GetItemChecked(0) Then
@@ -256,7 +255,7 @@ Partial Module ottimizzazione
     Public Sub OttimizzaAvastSecureBrowser()
         Dim valori As New optimization.GoogleChromeClass
         valori = Ottimizzazione.AvastSecureBrowserOptimization(My.Settings.AvastSecureBrowser_path)
-        If Ottimizza.listSoftwareOptimization.Items.Count <> Nothing Then
+        If Ottimizza.listSoftwareOptimization.Items.Count <> 0 Then
             Try
 
                 If Ottimizza.listSoftwareOptimization.GetItemChecked(0) Then
