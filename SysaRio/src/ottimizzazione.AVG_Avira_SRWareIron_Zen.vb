@@ -1,6 +1,3 @@
-Imports System.IO
-Imports System.Security
-
 Partial Module ottimizzazione
 
     ''' <summary>

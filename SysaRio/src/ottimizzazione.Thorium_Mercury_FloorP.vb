@@ -1,10 +1,4 @@
-Imports System.Runtime
-Imports System.Security
-Imports System.Security.AccessControl
-Imports System.Security.Principal
-Imports System.IO
 Imports Microsoft.VisualBasic.FileIO
-Imports Microsoft.Win32
 
 Partial Module ottimizzazione
 

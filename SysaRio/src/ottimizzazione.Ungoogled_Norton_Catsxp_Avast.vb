@@ -1,5 +1,3 @@
-Imports optimization.optimization
-
 Partial Module ottimizzazione
 
 #Region "UngoogledChromium"

@@ -1,8 +1,3 @@
-Imports System.Windows.Forms.VisualStyles.VisualStyleElement
-Imports System.Windows.Forms.VisualStyles.VisualStyleElement.ToolBar
-Imports System.Windows.Forms.VisualStyles.VisualStyleElement.Window
-Imports Microsoft.VisualBasic.FileIO.FileSystem
-
 Partial Module ottimizzazione
 '-----------------------------------------------------------------------------------------
 ' VIVALDI

@@ -1,7 +1,3 @@
-Imports System.IO
-Imports optimization
-Imports Microsoft.Win32
-
 Partial Module ottimizzazione
 
 #Region "Naver Whale"

@@ -1,6 +1,3 @@
-Imports Newtonsoft.Json
-Imports System.IO
-
 Partial Module ottimizzazione
     ''' <summary>
     ''' Every scan and optimization goes through this single field. It must be assigned before any
