@@ -1,5 +1,3 @@
-Imports migration.migration
-
 Public Class Migrazione
 
     ''' <summary>

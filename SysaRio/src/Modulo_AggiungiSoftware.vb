@@ -1,8 +1,3 @@
-Imports System.IO
-Imports System.IO.Compression
-Imports Microsoft.VisualBasic.FileIO
-Imports Microsoft.Win32
-Imports Newtonsoft.Json
 Module Modulo_AggiungiSoftware
 
 

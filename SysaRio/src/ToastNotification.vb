@@ -1,4 +1,3 @@
-Imports System.Runtime.InteropServices
 ''' <summary>
 ''' Borderless, always-on-top popup placed at the bottom right of the primary screen. It slides in
 ''' on load and closes itself when Timer1 ticks or the X button is clicked.

@@ -1,4 +1,3 @@
-Imports System.Drawing.Drawing2D
 ''' <summary>
 ''' TabControl that draws its own tabs. Every tab has the same size, taken from the widest and
 ''' tallest title, with an optional close box drawn on the right of each tab.

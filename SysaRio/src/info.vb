@@ -1,5 +1,4 @@
 Imports System.Drawing.Drawing2D
-Imports System.Runtime.InteropServices
 
 Public Class info
 

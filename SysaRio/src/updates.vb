@@ -1,11 +1,6 @@
-Imports System
-Imports System.ComponentModel
-Imports System.Diagnostics.FileVersionInfo
 Imports System.Text
 Imports System.Xml
 Imports System.Net
-Imports System.IO
-Imports System.Xml.Linq
 
 Module updates
 
