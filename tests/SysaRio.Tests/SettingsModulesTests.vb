@@ -2,7 +2,7 @@ Imports SysaRio
 Imports SysaRio.My
 
 ''' <summary>
-''' Settings window and personal modules (issue 9): module files through fileINI and the kernel32
+''' Settings window and personal modules: module files through fileINI and the kernel32
 ''' stand-in, placeholder paths, Save and Cancel of the settings window.
 ''' </summary>
 <Collection("Programma")>
