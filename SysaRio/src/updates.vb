@@ -149,7 +149,7 @@ Module updates
 
         Try
 
-            Dim translationsArray As XElement
+            Dim Traduzioni As XElement
 
             Dim client = New WebClient With {
                 .Encoding = Encoding.UTF8
@@ -157,31 +157,29 @@ Module updates
 
             Dim raw = client.DownloadString("https://www.vendor.example/localizations/hbr/translations.xml")
 
-            translationsArray = XElement.Parse(raw)
+            Traduzioni = XElement.Parse(raw)
 
-            For Each x In translationsArray.Elements
+            For Each x In Traduzioni.Elements
 
-                Dim languageitem As New ListViewItem(translationsArray.Element(x.Name.ToString).Element("lang_name").Value.ToString)
-                languageitem.Tag = translationsArray.Element(x.Name.ToString).Element("filename").Value.ToString
+                Dim languageitem As New ListViewItem(Traduzioni.Element(x.Name.ToString).Element("lang_name").Value.ToString)
+                languageitem.Tag = Traduzioni.Element(x.Name.ToString).Element("filename").Value.ToString
 
-                languageitem.SubItems.Add(translationsArray.Element(x.Name.ToString).Element("version").Value.ToString)
-                languageitem.SubItems.Add(translationsArray.Element(x.Name.ToString).Element("translator").Value.ToString)
+                languageitem.SubItems.Add(Traduzioni.Element(x.Name.ToString).Element("version").Value.ToString)
+                languageitem.SubItems.Add(Traduzioni.Element(x.Name.ToString).Element("translator").Value.ToString)
 
                 If Not My.Computer.FileSystem.FileExists(My.Application.Info.DirectoryPath & "\lang\" & languageitem.Tag) Then
                     languageitem.ImageIndex = 0
                 Else
 
-                    Dim docx As New XmlDocument
-                    docx.Load(My.Application.Info.DirectoryPath & "\lang\" & languageitem.Tag)
-                    Dim installedlanguageversion As String = docx.GetElementsByTagName("version").Item(0).InnerText
+                    Dim DocumentoLingua As New XmlDocument
+                    DocumentoLingua.Load(My.Application.Info.DirectoryPath & "\lang\" & languageitem.Tag)
+                    Dim installedlanguageversion As String = DocumentoLingua.GetElementsByTagName("version").Item(0).InnerText
 
-                    Dim sito_1 As Decimal
-                    sito_1 = Decimal.Parse(translationsArray.Element(x.Name.ToString).Element("version").Value.ToString, Globalization.CultureInfo.InvariantCulture)
+                    Dim VersioneSito As Decimal = Decimal.Parse(Traduzioni.Element(x.Name.ToString).Element("version").Value.ToString, Globalization.CultureInfo.InvariantCulture)
 
-                    Dim locale_1 As Decimal
-                    locale_1 = Decimal.Parse(installedlanguageversion, Globalization.CultureInfo.InvariantCulture)
+                    Dim VersioneInstallata As Decimal = Decimal.Parse(installedlanguageversion, Globalization.CultureInfo.InvariantCulture)
 
-                    If sito_1 > locale_1 Then
+                    If VersioneSito > VersioneInstallata Then
                         languageitem.ImageIndex = 1
                     End If
 
@@ -220,19 +218,19 @@ Module updates
 
     Public Sub CheckNewVersionLanguageInUse()
 
-        Dim LanguageFile As String
-        LanguageFile = My.Settings.Language
+        Dim CodiceLingua As String
+        CodiceLingua = My.Settings.Language
 
-        Dim docx As New XmlDocument
-        docx.Load(My.Application.Info.DirectoryPath & "\lang\" & LanguageFile & ".xml")
-        Dim installedlanguageversion As String = docx.GetElementsByTagName("version").Item(0).InnerText
+        Dim DocumentoLingua As New XmlDocument
+        DocumentoLingua.Load(My.Application.Info.DirectoryPath & "\lang\" & CodiceLingua & ".xml")
+        Dim installedlanguageversion As String = DocumentoLingua.GetElementsByTagName("version").Item(0).InnerText
 
         Dim translationVersion = "0"
         Dim translationName As String
 
         Try
 
-            Dim translationsArray As XElement
+            Dim Traduzioni As XElement
 
             Dim client = New WebClient With {
                 .Encoding = Encoding.UTF8
@@ -240,21 +238,19 @@ Module updates
 
             Dim raw = client.DownloadString("https://www.vendor.example/localizations/hbr/translations.xml")
 
-            translationsArray = XElement.Parse(raw)
+            Traduzioni = XElement.Parse(raw)
 
-            For Each x In translationsArray.Elements
+            For Each x In Traduzioni.Elements
 
-                If translationsArray.Element(x.Name.ToString).Element("filename").Value.ToString = LanguageFile & ".xml" Then
-                    translationVersion = translationsArray.Element(x.Name.ToString).Element("version").Value.ToString
-                    translationName = translationsArray.Element(x.Name.ToString).Element("lang_name").Value.ToString
-                    Dim sito_1 As Decimal = New Decimal
-                    sito_1 = Decimal.Parse(translationVersion, Globalization.CultureInfo.InvariantCulture)
-                    Dim locale_1 As Decimal = New Decimal
-                    locale_1 = Decimal.Parse(installedlanguageversion, Globalization.CultureInfo.InvariantCulture)
+                If Traduzioni.Element(x.Name.ToString).Element("filename").Value.ToString = CodiceLingua & ".xml" Then
+                    translationVersion = Traduzioni.Element(x.Name.ToString).Element("version").Value.ToString
+                    translationName = Traduzioni.Element(x.Name.ToString).Element("lang_name").Value.ToString
+                    Dim VersioneSito As Decimal = Decimal.Parse(translationVersion, Globalization.CultureInfo.InvariantCulture)
+                    Dim VersioneInstallata As Decimal = Decimal.Parse(installedlanguageversion, Globalization.CultureInfo.InvariantCulture)
 
-                    If sito_1 > locale_1 Then
+                    If VersioneSito > VersioneInstallata Then
                         If MessageBox.Show(var_newlanguageupdate_message, var_newlanguageupdate_title, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
-                            DownloadLanguageFileFromServer(LanguageFile & ".xml", translationName)
+                            DownloadLanguageFileFromServer(CodiceLingua & ".xml", translationName)
                         End If
                     End If
                 End If
