@@ -146,7 +146,7 @@ Module TwoFolderSoftware
             Try
                 Dim fs = File.OpenRead(filename)
                 backupZip = New ZipFile(fs)
-                If Not [String].IsNullOrEmpty("") Then
+                If Not String.IsNullOrEmpty("") Then
                     'If Encrypted 
                     backupZip.Password = var_passwordArchivio
                 End If
@@ -160,7 +160,7 @@ Module TwoFolderSoftware
                     worker.ReportProgress(20) 'Report progress to the UI
                     For Each entry As ZipEntry In backupZip
                         If entry.IsFile Then
-                            Dim targetName As [String] = entry.Name
+                            Dim targetName As String = entry.Name
                             Dim buffer = New Byte(4095) {}
                             'Create file on disk
 
@@ -191,7 +191,7 @@ Module TwoFolderSoftware
                     Dim fsLocal = File.OpenRead(System.Environment.GetFolderPath(System.Environment.SpecialFolder.ApplicationData) & "\Zalvara\Backup & Restore\temp\local.zip")
                     zipFileLocal = New ZipFile(fsLocal)
 
-                    If Not [String].IsNullOrEmpty("") Then
+                    If Not String.IsNullOrEmpty("") Then
                         'If Encrypted 
                         zipFileLocal.Password = ""
                     End If
@@ -200,7 +200,7 @@ Module TwoFolderSoftware
                     Else
                         For Each entry As ZipEntry In zipFileLocal
                             If entry.IsFile Then
-                                Dim targetName As [String] = entry.Name
+                                Dim targetName As String = entry.Name
                                 Dim buffer = New Byte(4095) {}
                                 'Create file on disk
 
@@ -227,7 +227,7 @@ Module TwoFolderSoftware
                         Dim fsRoaming = File.OpenRead(System.Environment.GetFolderPath(System.Environment.SpecialFolder.ApplicationData) & "\Zalvara\Backup & Restore\temp\roaming.zip")
                         zipFileRoaming = New ZipFile(fsRoaming)
 
-                        If Not [String].IsNullOrEmpty("") Then
+                        If Not String.IsNullOrEmpty("") Then
                             'If Encrypted 
                             zipFileRoaming.Password = ""
                         End If
@@ -236,7 +236,7 @@ Module TwoFolderSoftware
                         Else
                             For Each entry As ZipEntry In zipFileRoaming
                                 If entry.IsFile Then
-                                    Dim targetName As [String] = entry.Name
+                                    Dim targetName As String = entry.Name
                                     Dim buffer = New Byte(4095) {}
                                     'Create file on disk
 
@@ -462,14 +462,14 @@ Module TwoFolderSoftware
         Try
             Dim fs = File.OpenRead(percorsoFile)
             backupZip = New ZipFile(fs)
-            If Not [String].IsNullOrEmpty("") Then
+            If Not String.IsNullOrEmpty("") Then
                 'If Encrypted 
                 backupZip.Password = ""
             End If
 
             For Each entry As ZipEntry In backupZip
                 If entry.IsFile Then
-                    Dim targetName As [String] = entry.Name
+                    Dim targetName As String = entry.Name
                     Dim buffer = New Byte(4095) {}
                     'Create file on disk
 
