@@ -14,7 +14,7 @@ Partial Module ottimizzazione
         'Trovo il percorso dove risiede l'eseguibile
         TrovaPercorsoEseguibile("thorium")
         Dim TC As New optimization.GoogleChromeClass
-        TC = ottimizzazione.ThoriumOptimization(My.Settings.Thorium_path)
+        TC = Ottimizzazione.ThoriumOptimization(My.Settings.Thorium_path)
         With Ottimizza
             .listSoftwareInfo.Items.Add(varLinguaVersioneSoftware & ": " & TC.Version)
             .listSoftwareInfo.Items.Add(varLinguaCartellaProfiloLocale & ": " & TC.LocalProfileFolder)
@@ -33,7 +33,7 @@ Partial Module ottimizzazione
     ''' </summary>
     Public Sub OttimizzaThorium()
         Dim TC As New optimization.GoogleChromeClass
-        TC = ottimizzazione.ThoriumOptimization(My.Settings.Thorium_path)
+        TC = Ottimizzazione.ThoriumOptimization(My.Settings.Thorium_path)
         ' With no items, GetItemChecked(0) would throw, so nothing runs until a scan has filled
         ' the list.
         If Ottimizza.listSoftwareOptimization.Items.Count <> 0 Then
@@ -89,7 +89,7 @@ Partial Module ottimizzazione
     Public Sub ScansionaMercury()
         AzzeraDati()
         Dim TC As New optimization.FirefoxClass
-        TC = ottimizzazione.MercuryOptimization(My.Settings.Mercury_path)
+        TC = Ottimizzazione.MercuryOptimization(My.Settings.Mercury_path)
         With Ottimizza
             .listSoftwareInfo.Items.Add(varLinguaVersioneSoftware & ": " & TC.Version)
             .listSoftwareInfo.Items.Add(varLinguaCartellaProfiloDefault & ": " & TC.DefaultProfileFolder)
@@ -110,7 +110,7 @@ Partial Module ottimizzazione
     ''' </summary>
     Public Sub OttimizzaMercury()
         Dim TC As New optimization.FirefoxClass
-        TC = ottimizzazione.MercuryOptimization(My.Settings.Mercury_path)
+        TC = Ottimizzazione.MercuryOptimization(My.Settings.Mercury_path)
         If Ottimizza.listSoftwareOptimization.Items.Count <> 0 Then
             ' Each checked item's ToString is its label, for example "Thumbnails: 3 MB".
             Dim selectedItem = Ottimizza.listSoftwareOptimization.CheckedItems
@@ -198,7 +198,7 @@ Partial Module ottimizzazione
     Public Sub ScansionaFloorP()
         AzzeraDati()
         Dim TC As New optimization.FirefoxClass
-        TC = ottimizzazione.FloorPOptimization(My.Settings.FloorP_path)
+        TC = Ottimizzazione.FloorPOptimization(My.Settings.FloorP_path)
         With Ottimizza
             .listSoftwareInfo.Items.Add(varLinguaVersioneSoftware & ": " & TC.Version)
             .listSoftwareInfo.Items.Add(varLinguaCartellaProfiloDefault & ": " & TC.DefaultProfileFolder)
@@ -219,7 +219,7 @@ Partial Module ottimizzazione
     ''' </summary>
     Public Sub OttimizzaFloorP()
         Dim TC As New optimization.FirefoxClass
-        TC = ottimizzazione.FloorPOptimization(My.Settings.FloorP_path)
+        TC = Ottimizzazione.FloorPOptimization(My.Settings.FloorP_path)
         If Ottimizza.listSoftwareOptimization.Items.Count <> 0 Then
             Dim selectedItem = Ottimizza.listSoftwareOptimization.CheckedItems
             Dim cancella_crashreports, cancella_backups, cancella_minidumps, cancella_cache, cancella_thumbnails As Boolean

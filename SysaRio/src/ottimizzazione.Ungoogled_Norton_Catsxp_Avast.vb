@@ -10,7 +10,7 @@ Partial Module ottimizzazione
         'Trovo il percorso dove risiede l'eseguibile
         TrovaPercorsoEseguibile("Ungoogled Chromium")
         Dim TC As New optimization.GoogleChromeClass
-        TC = ottimizzazione.UngoogledChromiumOptimization(My.Settings.UngoogledChromium_path)
+        TC = Ottimizzazione.UngoogledChromiumOptimization(My.Settings.UngoogledChromium_path)
         With Ottimizza
             .listSoftwareInfo.Items.Add(varLinguaVersioneSoftware & ": " & TC.Version)
             .listSoftwareInfo.Items.Add(varLinguaCartellaProfiloLocale & ": " & TC.LocalProfileFolder)
